@@ -190,6 +190,8 @@ Partial Public Class FormMENUE
                 rtn = Kinittable()
                 If rtn <> 0 Then
                     MsgBox("勘定科目表の設定に失敗しました")
+                Else
+                    KAopen()
                 End If
 
             End If

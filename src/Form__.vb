@@ -283,15 +283,18 @@ Public Class Form仕訳
     ''' <summary>
     ''' Copies the Wrecs buffer into the controls. When a control's text actually changes, its
     ''' TextChanged handler writes back into Wrecs, so the order matters. Setting 日付 can rebuild
-    ''' Wrecs仕訳ID and wDataSet in the entry modes and clears Wrecs仕訳ID in the change modes. Setting
-    ''' 社員ID reformats and re-looks-up the employee. Both happen before 仕訳ID and 社員名 are written.
+    ''' wDataSet in the entry modes; Wrecs仕訳ID is kept across it in every mode. Setting 社員ID
+    ''' reformats and re-looks-up the employee. Both happen before 仕訳ID and 社員名 are written.
     ''' </summary>
     Public Sub SFormDispW()
         '画面の表示・更新処理
         '伝票NO
         伝票NO.Text = CStr(Wrecs伝票NO)
         '仕訳日付
+        ' 日付_TextChanged clears the ID in the change modes, so the ID shown here is kept across it.
+        Dim w仕訳ID As String = Wrecs仕訳ID
         日付.Text = CStr(Wrecs日付)
+        Wrecs仕訳ID = w仕訳ID
         '仕訳ID
         仕訳ID.Text = Wrecs仕訳ID
         '社員コード

@@ -147,7 +147,6 @@ namespace Siwake
 
 			sqlReader.Set("SELECT KamokuCd,KamokuName FROM MKMK");
 			sqlReader.Open();
-			sqlReader.Read();
 			string strName = "";
 			while (sqlReader.Read())
 			{

@@ -1,0 +1,38 @@
+Imports System.IO
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub FirstStartCreatesDatabaseKeepsSampleEditionAndShowsMenu()
+        NewProgramFolder()
+        UseNewDatabase()
+        ' A settings file points at a database that does not exist yet, so FormCONN appears.
+        writini仕訳()
+        Dim conn As Integer = 0
+        Dim menu As FormMENUE
+        Using d As New Dialogs(Function(f)
+                                   If TypeOf f Is FormCONN Then
+                                       conn += 1
+                                       ' A user reads the dialog for longer than SqlClient's pool blocks after
+                                       ' the failed login; the test clears the pool instead of waiting.
+                                       Data.SqlClient.SqlConnection.ClearAllPools()
+                                       CType(f, FormCONN).Button進む.PerformClick()
+                                       Return True
+                                   End If
+                                   Return False
+                               End Function)
+            menu = New FormMENUE
+            Assert.Contains(d.Texts, Function(t) t.Contains("サンプル版"))
+        End Using
+        Assert.Equal(1, conn)
+        Assert.True(samplesw)
+        Assert.False(menu.PanelPROJECT.Visible)
+        Assert.Equal(Cmitouroku, menu.Labelkaisyaname.Text)
+        Assert.Contains("siwaketest", File.ReadAllText(CDir & "XML\siwake.xml"))
+        ' The new chart is loaded at once, so typed account IDs find their names.
+        Assert.Equal(9, jdskamoku.Tables("勘定科目表").Rows.Count)
+        Assert.Equal(9, CInt(Scalar("SELECT COUNT(*) FROM 勘定科目表")))
+        menu.Dispose()
+    End Sub
+
+End Class
