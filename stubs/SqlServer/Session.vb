@@ -141,7 +141,12 @@ Friend Class Session
                 Dim ps As New List(Of KeyValuePair(Of String, Object))
                 For i = 2 To values.Count - 1
                     Dim n = If(names(i) <> "", names(i), If(i - 2 < declNames.Count, declNames(i - 2), "@p" & (i - 1)))
-                    ps.Add(New KeyValuePair(Of String, Object)(n, values(i)))
+                    Dim v = values(i), dt As DateTime
+                    ' SQL Server (us_english) reads text like 5/1/2024 1:02:03 PM as month/day/year when it
+                    ' lands in a datetime column; MariaDB would store a zero date, so bind it as a date.
+                    If TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^\s*\d{1,2}/\d{1,2}/\d{4}(\s+\d{1,2}:\d{2}(:\d{2}(\.\d+)?)?(\s*[AP]M)?)?\s*$", RegexOptions.IgnoreCase) AndAlso
+                       DateTime.TryParse(CStr(v), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dt) Then v = dt
+                    ps.Add(New KeyValuePair(Of String, Object)(n, v))
                 Next
                 ok = Execute(w, CStr(values(0)), ps, True)
             Else
@@ -152,15 +157,16 @@ Friend Class Session
         End While
     End Sub
 
-    ''' <summary>Runs each statement of a batch in order; stops at the first error. False on error.</summary>
+    ''' <summary>Runs each statement of a batch in order; the first error ends it. False on error.</summary>
     Private Function Execute(w As TokenWriter, sql As String, ps As List(Of KeyValuePair(Of String, Object)), inProc As Boolean) As Boolean
         If Log Then Console.Error.WriteLine("<< " & sql & If(ps Is Nothing, "", " [" & String.Join(", ", ps.Select(Function(p) p.Key & "=" & Convert.ToString(p.Value))) & "]"))
-        Dim doneTok = If(inProc, &HFF, &HFD)
+        Dim doneTok = If(inProc, &HFF, &HFD), ok = True
         For Each st In Rewriter.Parse(sql)
-            If st.SetOption IsNot Nothing Then
+            If st.SetOption IsNot Nothing Then ' still honoured after an error, so the options get reset
                 If st.SetOption = "FMTONLY" Then fmtOnly = st.SetOn Else browse = st.SetOn
                 Continue For
             End If
+            If Not ok Then Continue For
             If fmtOnly AndAlso Not (st.Verb = "SELECT" AndAlso st.Sql.Count = 1) Then Continue For ' metadata only
             Dim mark = w.Ms.Position, count = 0, hadResult = False
             Try
@@ -191,10 +197,10 @@ Friend Class Session
                 If Log Then Console.Error.WriteLine("!! " & ex.Message)
                 w.ErrorToken(If(TypeOf ex Is MySqlException, DirectCast(ex, MySqlException).Number, 50000), ex.Message)
                 w.Done(doneTok, TokenWriter.DoneError, 0, 0)
-                Return False
+                ok = False
             End Try
         Next
-        Return True
+        Return ok
     End Function
 
     Private Sub SendResult(w As TokenWriter, rd As MySqlDataReader, doneTok As Integer)

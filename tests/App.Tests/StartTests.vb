@@ -28,7 +28,7 @@ Public Class StartTests
         Assert.True(samplesw)
         Assert.False(menu.PanelPROJECT.Visible)
         Assert.Equal(Cmitouroku, menu.Labelkaisyaname.Text)
-        Assert.Contains("siwaketest", File.ReadAllText(CDir & "XML\siwake.xml"))
+        Assert.Contains(TestDB, File.ReadAllText(CDir & "XML\siwake.xml"))
         ' The new chart is loaded at once, so typed account IDs find their names.
         Assert.Equal(9, jdskamoku.Tables("勘定科目表").Rows.Count)
         Assert.Equal(9, CInt(Scalar("SELECT COUNT(*) FROM 勘定科目表")))

@@ -8,7 +8,8 @@ Imports System.Data.SqlClient
 ''' Server stand-in, and a timer that answers the program's modal dialogs.
 ''' </summary>
 Public Module TestSupport
-    Public Const TestDB As String = "siwaketest"
+    ' SIWAKE_TESTDB lets two test runs on one machine keep apart.
+    Public ReadOnly TestDB As String = If(Environment.GetEnvironmentVariable("SIWAKE_TESTDB"), "siwaketest")
 
     ''' <summary>
     ''' Makes a new program folder (CDir) holding XML\ with the seed files beside the exe.
