@@ -148,7 +148,9 @@ Friend Class Session
                        DateTime.TryParse(CStr(v), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dt) Then v = dt
                     ps.Add(New KeyValuePair(Of String, Object)(n, v))
                 Next
+                Dim saved = (fmtOnly, browse) ' SET options inside sp_executesql end with it
                 ok = Execute(w, CStr(values(0)), ps, True)
+                fmtOnly = saved.fmtOnly : browse = saved.browse
             Else
                 w.ErrorToken(2812, "Could not find stored procedure '" & proc & "'.")
             End If
