@@ -371,8 +371,8 @@ Public Class Form仕訳
         '画面の更新を行う
         Cursor.Show()
         ' Re-highlights the current grid row after the refresh. This is skipped when the grid has
-        ' no current row (-1).
-        If DataGrid選択仕訳伝票.CurrentRowIndex >= 0 Then
+        ' no current row (-1) or no rows; Mono reports row 0 for an empty grid.
+        If DataGrid選択仕訳伝票.CurrentRowIndex >= 0 AndAlso BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count > 0 Then
             DataGrid選択仕訳伝票.Select(DataGrid選択仕訳伝票.CurrentRowIndex)
             DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
         End If

@@ -101,8 +101,7 @@ Partial Class Form勘定科目表
         '
         'SqlConnection1
         '
-        Me.SqlConnection1.ConnectionString = "data source=dbserver.example;initial catalog=簿記DB;integrated security=SSPI;persist security inf" & _
-            "o=True;workstation id=dbserver.example;packet size=4096"
+        Me.SqlConnection1.ConnectionString = wConnectionString
         '
         'SqlInsertCommand1
         '

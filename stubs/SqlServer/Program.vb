@@ -1,6 +1,8 @@
 ' SQL Server stand-in for this project: listens for TDS clients on 127.0.0.1:1433 and hands their SQL
 ' on to MariaDB, one MariaDB connection and one thread per client. Runs until killed.
-' Usage: dotnet run [-- <MariaDB server or socket path, default localhost>]
+' Build: dotnet build stubs/SqlServer
+' Run:   dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll [MariaDB server or socket path, default localhost]
+'        (SQLSTANDIN_LOG=1 logs each batch and its rewritten statements to stderr); stop it with kill <pid>.
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading

@@ -16,18 +16,18 @@ End Class
 
 Friend Module Rewriter
     Private Const Opt As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
-    ' Masked pieces: string literals become STR placeholders, quoted names and comments NAME ones.
+    ' Masked pieces: string literals become STR placeholders, quoted names NAME ones.
     Private Const STR = "\uE000\d+\uE001"
     Private Const NAME = "(?:[\w$#]+|\uE002\d+\uE003)"
     Private Const BAL = "\((?>[^()]+|\((?<d>)|\)(?<-d>))*(?(d)(?!))\)"
     Private ReadOnly OPERAND As String = "(?:" & STR & "|@[\w$#@]+|" & NAME & "(?:\s*\.\s*" & NAME & ")*(?:\s*" & BAL & ")?|" & BAL & ")"
     Private ReadOnly Chain As New Regex("(?<![\w$#@.\uE001\uE003])(?<o>" & OPERAND & ")(?:\s*\+\s*(?<o>" & OPERAND & "))+", Opt)
 
-    ''' <summary>Hides string literals, quoted names and comments behind placeholders.</summary>
+    ''' <summary>Hides string literals and quoted names behind placeholders and drops comments.</summary>
     Private Function Mask(sql As String, saved As List(Of String)) As String
         Dim sb As New StringBuilder, i = 0
         While i < sql.Length
-            Dim c = sql(i), j = -1, isStr = False
+            Dim c = sql(i), j = -1, isStr = False, isComment = False
             Dim nx = If(i + 1 < sql.Length, sql(i + 1), ChrW(0))
             If c = "'"c OrElse ((c = "N"c OrElse c = "n"c) AndAlso nx = "'"c AndAlso (i = 0 OrElse Not Char.IsLetterOrDigit(sql(i - 1)))) Then
                 isStr = True : j = Close(sql, sql.IndexOf("'"c, i) + 1, "'"c)
@@ -36,13 +36,15 @@ Friend Module Rewriter
             ElseIf c = """"c Then
                 j = Close(sql, i + 1, """"c)
             ElseIf c = "-"c AndAlso nx = "-"c Then
-                j = sql.IndexOf(ChrW(10), i) : If j < 0 Then j = sql.Length
+                j = sql.IndexOf(ChrW(10), i) : isComment = True : If j < 0 Then j = sql.Length
             ElseIf c = "/"c AndAlso nx = "*"c Then
-                j = sql.IndexOf("*/", i + 2) : j = If(j < 0, sql.Length, j + 2)
+                j = sql.IndexOf("*/", i + 2) : isComment = True : j = If(j < 0, sql.Length, j + 2)
             End If
             If j < 0 Then sb.Append(c) : i += 1 : Continue While
             Dim piece = sql.Substring(i, j - i)
-            If piece.Equals("[dbo]", StringComparison.OrdinalIgnoreCase) Then
+            If isComment Then ' T-SQL comments need no space after --, so they are simply left out
+                sb.Append(" "c)
+            ElseIf piece.Equals("[dbo]", StringComparison.OrdinalIgnoreCase) Then
                 sb.Append("dbo")
             Else
                 saved.Add(piece)
@@ -78,7 +80,7 @@ Friend Module Rewriter
         Dim list As New List(Of Statement)
         For Each part In masked.Split(";"c)
             Dim s = part.Trim()
-            If s = "" OrElse Regex.IsMatch(s, "^\uE002\d+\uE003$") Then Continue For
+            If s = "" Then Continue For
             Dim st As New Statement With {.Verb = Regex.Match(s, "^\(*\s*(\w+)").Groups(1).Value.ToUpperInvariant()}
             Dim m = Regex.Match(s, "^SET\s+(FMTONLY|NO_BROWSETABLE)\s+(ON|OFF)$", Opt)
             If m.Success Then

@@ -46,14 +46,14 @@ Friend Class Session
                         Case 6 : w.Done(&HFD, TokenWriter.DoneAttn, 0, 0) ' attention: nothing is running any more
                         Case Else : Throw New NotSupportedException("TDS request type " & m.Type & " is not supported")
                     End Select
-                Catch ex As Exception When Not TypeOf ex Is IO.IOException
+                Catch ex As Exception ' e.g. a parameter type not served: answer with that error alone
+                    w = New TokenWriter
                     w.ErrorToken(50000, ex.Message) : w.Done(&HFD, TokenWriter.DoneError, 0, 0)
                 End Try
-                Dim outb = w.Finish()
-                If Log Then Console.Error.WriteLine("HEX " & BitConverter.ToString(outb))
-                tds.Send(4, outb)
+                tds.Send(4, w.Finish())
             Loop
-        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is SocketException OrElse TypeOf ex Is ObjectDisposedException
+        Catch ex As Exception ' client gone or a malformed request: end this connection only
+            If Log Then Console.Error.WriteLine("-- connection closed: " & ex.Message)
         Finally
             db?.Dispose()
             client.Close()
@@ -193,11 +193,11 @@ Friend Class Session
                     w.Done(doneTok, If(code >= 0, TokenWriter.DoneCount, 0), If(code >= 0, &HC3 + Math.Max(code - 1, 0), 0), Math.Max(count, 0))
                 End If
                 If st.UseDb IsNot Nothing Then w.EnvChange(1, st.UseDb, curDb) : curDb = st.UseDb
-            Catch ex As Exception When TypeOf ex Is MySqlException OrElse TypeOf ex Is InvalidOperationException OrElse
-                                      TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is NotSupportedException
+            Catch ex As Exception
                 w.Rewind(mark)
                 If Log Then Console.Error.WriteLine("!! " & ex.Message)
-                w.ErrorToken(If(TypeOf ex Is MySqlException, DirectCast(ex, MySqlException).Number, 50000), ex.Message)
+                Dim num = If(TypeOf ex Is MySqlException, DirectCast(ex, MySqlException).Number, 0)
+                w.ErrorToken(If(num > 0, num, 50000), ex.Message)
                 w.Done(doneTok, TokenWriter.DoneError, 0, 0)
                 ok = False
             End Try

@@ -92,7 +92,7 @@ Public Class Dialogs
             If skip.Contains(f) OrElse Not f.Visible Then Continue For
             If f.GetType().Assembly Is GetType(Form).Assembly OrElse f.GetType().Assembly Is GetType(Interaction).Assembly Then
                 Dim fields = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                Texts.Add(String.Join(" ", fields.Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
+                Texts.Add(String.Join(" ", fields.Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))).Trim())
                 f.Close()
             ElseIf answer IsNot Nothing AndAlso answer(f) Then
                 skip.Add(f)
