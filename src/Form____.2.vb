@@ -131,8 +131,8 @@ Public Class Form仕訳決算
                     If selectnextm < 12 Then
                         add年 = 0
                         nextm = selectnextm + 1
-                    ElseIf selectnextm = 12 Then
-                        add年 = 1
+                    ElseIf selectnextm Mod 12 = 0 Then
+                        add年 = selectnextm \ 12
                         nextm = 1
                     Else
                         add年 = 1
@@ -263,8 +263,8 @@ Public Class Form仕訳決算
                 add年 = 0
                 nextm = selectnextm + 1
             ElseIf selectnextm Mod 12 = 0 Then
-                ' Unlike the other handlers, the year offset is selectnextm \ 12, so selectnextm
-                ' 24 gives January 1 two years on and ends on December 31 of the next year.
+                ' The year offset is selectnextm \ 12, so selectnextm 24 gives January 1 two
+                ' years on and ends on December 31 of the next year.
                 add年 = selectnextm \ 12
                 nextm = 1
             Else

@@ -123,8 +123,8 @@ Public Class Form仕訳整理
                         iAddYear = 0
                         iNextMonth = iMonth2 + 1
                     Else
-                        iAddYear = 1
-                        If iMonth2 = 12 Then
+                        iAddYear = iMonth2 \ 12
+                        If iMonth2 Mod 12 = 0 Then
                             iNextMonth = 1
                         Else
                             iMonth2 = iMonth2 - 12
@@ -228,9 +228,9 @@ Public Class Form仕訳整理
         Else
             iMonth2 = 12
         End If
-        ' For end indexes 12 and up, iMonth2 is over 12 and can never equal Month(dateend), so
-        ' those picks always recompute.
-        If iMonth2 <> Month(dateend) Then
+        ' A pick is skipped only when it names the month of dateend in datestart's year. For end
+        ' indexes 12 and up, iMonth2 is over 12, so those picks always recompute.
+        If iMonth2 <> Month(dateend) Or Year(dateend) <> Year(datestart) Then
             Try
                 If Me.ListBox月から.SelectedIndex >= 0 And Me.ListBox月から.SelectedIndex < Me.ListBox月から.Items.Count Then
                     iMonth1 = CInt(Trim(Me.ListBox月から.Items.Item(Me.ListBox月から.SelectedIndex).ToString()))
