@@ -37,6 +37,9 @@ Namespace SQLDMO
                     cmd.ExecuteNonQuery()
                 End Using
             End Using
+            ' SqlClient's pool blocks opens for a while after a failed login; the database exists
+            ' now, so that memory is dropped and the caller's next open reaches it.
+            SqlConnection.ClearAllPools()
         End Sub
     End Class
 

@@ -13,9 +13,6 @@ Public Class StartTests
         Using d As New Dialogs(Function(f)
                                    If TypeOf f Is FormCONN Then
                                        conn += 1
-                                       ' A user reads the dialog for longer than SqlClient's pool blocks after
-                                       ' the failed login; the test clears the pool instead of waiting.
-                                       Data.SqlClient.SqlConnection.ClearAllPools()
                                        CType(f, FormCONN).Button進む.PerformClick()
                                        Return True
                                    End If
