@@ -305,7 +305,9 @@ Public Class Class事業
 
             Finally
                 adpt.SelectCommand.Dispose()
-                adpt.Dispose()
+                ' adpt keeps this SELECT, without the XML INSERT, so that dtupdate can build its
+                ' commands from it.
+                adpt.InsertCommand = Nothing
             End Try
             Return (0)
         End Get

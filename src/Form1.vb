@@ -206,8 +206,9 @@ Public Class Form事業情報
                     End If
 
                 Else
-                    If JAactupdate(Wkaisya会社名) = 0 Then
+                    If JAactupdate(Wkaisya会社名が) = 0 Then
                         MsgBox("会社情報を更新しました")
+                        kaisyaname = Wkaisya会社名
                         Call JupdatetableDataGrid(kaisyaNO)
                         sFormMENUE.LabelkaisyaNO.Text = kaisyaNO
                         sFormMENUE.Labelkaisyaname.Text = kaisyaname
@@ -238,8 +239,8 @@ Public Class Form事業情報
     End Sub
 
     ''' <summary>
-    ''' Returns the NO of the last row in table order plus one, not the largest NO. Rows 100, 101,
-    ''' 103 in that order give 104. An empty table, or any error while reading, gives 100.
+    ''' Returns the largest NO plus one, whatever the row order. Rows 100, 103, 101 give 104. An
+    ''' empty table, or any error while reading, gives 100.
     ''' </summary>
     Public Function JgetWkaisyaNO() As Integer
         Dim dt As DataTable = New DataTable()
@@ -250,7 +251,7 @@ Public Class Form事業情報
                 For ii = 0 To (dt.Rows.Count - 1)
                     If Len(dt.Rows(ii).Item("会社名")) > 0 Then
                     End If
-                    JgetWkaisyaNO = CType(dt.Rows(ii).Item("NO"), Integer)
+                    JgetWkaisyaNO = Math.Max(JgetWkaisyaNO, CType(dt.Rows(ii).Item("NO"), Integer))
                 Next
                 JgetWkaisyaNO = JgetWkaisyaNO + 1
             Else
@@ -363,9 +364,8 @@ Public Class Form事業情報
         Return 0
     End Function
     ''' <summary>
-    ''' The existence check looks up the edited name, but the UPDATE matches on NO. If the name has
-    ''' been changed to one not yet in the table, the check finds no row and -1 is returned without
-    ''' updating.
+    ''' argname is the name the company is listed under. The existence check looks it up, and the
+    ''' UPDATE matches on NO and writes the edited name, so a renamed company is updated too.
     ''' </summary>
     Public Function JAactupdate(ByVal argname As String) As Integer
         Dim sqlstr As String

@@ -567,8 +567,10 @@ Partial Public Class FormMENUE
 
         If argkaisyaNO <> "" Then
             Try
-                startdate = jdskaisya.Tables("事業情報").Rows(0).Item("創立年月日").ToString
-                lastmonth = jdskaisya.Tables("事業情報").Rows(0).Item("決算月").ToString
+                ' The company's own row, which need not be the first one once 事業情報 was reloaded.
+                Dim kr As DataRow = jdskaisya.Tables("事業情報").Select("NO=" & CInt(argkaisyaNO))(0)
+                startdate = kr.Item("創立年月日").ToString
+                lastmonth = kr.Item("決算月").ToString
 
                 If argdate.Month = lastmonth Then
                     nextdatestart = CDate(argdate.AddMonths(1).Year.ToString & "/" & argdate.AddMonths(1).Month.ToString & "/01")
