@@ -687,7 +687,12 @@ Partial Public Class FormMENUE
     Private Sub LinkLabelLANRIVO_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LinkLabelLANRIVO.Click
         LinkLabelLANRIVO.LinkVisited = True
 
-        System.Diagnostics.Process.Start("http://www.vendor.example")
+        Try
+            System.Diagnostics.Process.Start("http://www.vendor.example")
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono 6 no longer hands a URL on to xdg-open by itself.
+            System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example")
+        End Try
 
     End Sub
 

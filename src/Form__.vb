@@ -107,9 +107,9 @@ Public Class Form仕訳
                     jForm入力社員.Close()
                     jForm入力社員 = Nothing
                 Else
-                    ' A code already held is accepted without the dialog only while its looked-up
-                    ' name still equals 入力者名.
-                    If 入力者名 = Function社員名(入力者コード, kaisyaNO, Jdssyain) Then
+                    ' A code already held is accepted without the dialog only while it has a name
+                    ' and its looked-up name still equals 入力者名; an unknown code is asked again.
+                    If 入力者名 <> "" And 入力者名 = Function社員名(入力者コード, kaisyaNO, Jdssyain) Then
                         wint入力社員 = 0
                     Else
                         jForm入力社員 = New Form入力者

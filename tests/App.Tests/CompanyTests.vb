@@ -182,6 +182,7 @@ Public Class CompanyTests
                                    End Function)
                 Dim j As New Form仕訳
                 Assert.Equal(codes.Length > 1, d.Texts.Any(Function(t) t.Contains("社員コードの登録をお願いします")))
+                Assert.Empty(q) ' an unknown code is asked again
                 j.Dispose()
             End Using
         Next
@@ -209,6 +210,17 @@ Public Class CompanyTests
             Licensed(New FormMENUE)
         End Using
         Assert.Equal("100", kaisyaNO)
+    End Sub
+
+    <Fact>
+    Public Sub VendorLinkHandsTheUrlToTheBrowser()
+        Dim m = Menu()
+        ' stubs/ holds the browser stand-in, as the README's start command puts it on PATH.
+        Dim stubs = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs"))
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Click(m.LinkLabelLANRIVO)
+        Assert.True(m.LinkLabelLANRIVO.LinkVisited)
+        m.Close()
     End Sub
 
     <Fact>
