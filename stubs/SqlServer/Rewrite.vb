@@ -124,10 +124,6 @@ Friend Module Rewriter
         ' NCHAR/NVARCHAR would be utf8mb3 in MariaDB; a bare DECIMAL is decimal(18,0) in SQL Server.
         s = Regex.Replace(s, "\bN(CHAR|VARCHAR)\b", "$1", Opt)
         s = Regex.Replace(s, "\b(DECIMAL|NUMERIC)\b(?!\s*\()", "$1(18,0)", Opt)
-        ' SQL Server's FLOAT is double, REAL single and TINYINT unsigned.
-        s = Regex.Replace(s, "\bFLOAT\b(?!\s*\()", "DOUBLE", Opt)
-        s = Regex.Replace(s, "\bREAL\b", "FLOAT", Opt)
-        s = Regex.Replace(s, "\bTINYINT\b(?!\s+UNSIGNED)", "TINYINT UNSIGNED", Opt)
         ' col type [...] IDENTITY [(seed, step)] -> integer AUTO_INCREMENT column that stays a key
         Dim seed As String = Nothing, needKey As String = Nothing
         s = Regex.Replace(s, "(?<=[(,]\s*)(?<col>" & NAME & ")\s+(?<type>\w+)(?<size>\s*\([\d\s,]*\))?(?<mid>[^,()]*?)\bIDENTITY\b(?:\s*\(\s*(?<seed>-?\d+)\s*,\s*-?\d+\s*\))?",

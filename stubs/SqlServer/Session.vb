@@ -141,12 +141,7 @@ Friend Class Session
                 Dim ps As New List(Of KeyValuePair(Of String, Object))
                 For i = 2 To values.Count - 1
                     Dim n = If(names(i) <> "", names(i), If(i - 2 < declNames.Count, declNames(i - 2), "@p" & (i - 1)))
-                    Dim v = values(i), dt As DateTime
-                    ' SQL Server (us_english) reads text like 5/1/2024 1:02:03 PM as month/day/year when it
-                    ' lands in a datetime column; MariaDB would store a zero date, so bind it as a date.
-                    If TypeOf v Is String AndAlso Regex.IsMatch(CStr(v), "^\s*\d{1,2}/\d{1,2}/\d{4}(\s+\d{1,2}:\d{2}(:\d{2}(\.\d+)?)?(\s*[AP]M)?)?\s*$", RegexOptions.IgnoreCase) AndAlso
-                       DateTime.TryParse(CStr(v), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dt) Then v = dt
-                    ps.Add(New KeyValuePair(Of String, Object)(n, v))
+                    ps.Add(New KeyValuePair(Of String, Object)(n, values(i)))
                 Next
                 Dim saved = (fmtOnly, browse) ' SET options inside sp_executesql end with it
                 ok = Execute(w, CStr(values(0)), ps, True)

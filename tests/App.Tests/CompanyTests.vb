@@ -57,25 +57,6 @@ Public Class CompanyTests
         Return CStr(Scalar("SELECT GROUP_CONCAT(" & sql))
     End Function
 
-    ' Answers OK to each message box shown while it lives, and keeps its text.
-    Private Class Answer
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly timer As New Timer With {.Interval = 50}
-        Public Sub New()
-            AddHandler timer.Tick, Sub()
-                                       For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm").ToList()
-                                           Texts.Add(String.Join(" ", f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))))
-                                           f.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-            timer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            timer.Dispose()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub NewCompanyIsStoredWithItsTablesSeededFromXml()
         Dim m = Menu()
@@ -151,7 +132,7 @@ Public Class CompanyTests
         Dim m = Menu()
         NewCompany("一号商事", 3)
         NewCompany("二号工業", 12)
-        Using d As New Answer
+        Using d As New Dialogs
             Dim f = Open()
             f.ListBox事業.SelectedIndex = f.ListBox事業.Items.IndexOf("二号工業")
             f.削除Button.PerformClick()

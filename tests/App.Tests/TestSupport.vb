@@ -67,7 +67,7 @@ End Module
 
 ''' <summary>
 ''' While it lives, a UI timer answers the modal dialogs that a handler opens: a message box or an
-''' input box is closed (an input box answers empty), and its text is kept in Texts. Other forms
+''' input box is answered OK (an input box answers empty), and its text is kept in Texts. Other forms
 ''' are handed to the given answer, if any.
 ''' </summary>
 Public Class Dialogs
@@ -93,7 +93,7 @@ Public Class Dialogs
             If f.GetType().Assembly Is GetType(Form).Assembly OrElse f.GetType().Assembly Is GetType(Interaction).Assembly Then
                 Dim fields = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                 Texts.Add(String.Join(" ", fields.Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))).Trim())
-                f.Close()
+                f.DialogResult = DialogResult.OK
             ElseIf answer IsNot Nothing AndAlso answer(f) Then
                 skip.Add(f)
             End If
