@@ -1090,7 +1090,7 @@ Public Class Form仕訳
                 ' position.
                 wi = DataGrid選択仕訳伝票.CurrentRowIndex
                 DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
-                If wi < 0 Then
+                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then
                     DataGrid選択仕訳伝票.DataSource = Nothing
                     SInitBufW()
                 Else

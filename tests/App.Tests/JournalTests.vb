@@ -103,6 +103,16 @@ Public Class JournalTests
     End Sub
 
     <Fact>
+    Public Sub ClickOnEmptySlipListPicksNothing()
+        NewBooks()
+        Dim f = OpenSlipForm("変更")
+        GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGrid選択仕訳伝票, EventArgs.Empty})
+        Assert.True(f.Visible)
+        Assert.Equal("", Wrecs仕訳ID)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub IdSequenceCountsDeletedSlipsButNotHistory()
         NewBooks()
         Dim f = OpenSlipForm("新規入力")
