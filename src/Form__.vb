@@ -1090,7 +1090,9 @@ Public Class Form仕訳
                 ' position.
                 wi = DataGrid選択仕訳伝票.CurrentRowIndex
                 DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
-                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then
+                ' No slip is picked when the grid has no current row or no rows; Mono reports row 0
+                ' for an empty grid and a press there adds a blank row without a 仕訳ID.
+                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 OrElse IsDBNull(DataGrid選択仕訳伝票.Item(wi, 2)) Then
                     DataGrid選択仕訳伝票.DataSource = Nothing
                     SInitBufW()
                 Else
