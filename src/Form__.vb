@@ -1260,6 +1260,12 @@ Public Class Form仕訳
         End Select
     End Sub
 
+    Private Sub DataGrid選択仕訳伝票_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid選択仕訳伝票.Leave
+        ' Mono's DataGrid ends the edit of its list when the focus leaves it, so a cleared list
+        ' (DataSource = Nothing) gets an empty table first.
+        If DataGrid選択仕訳伝票.DataSource Is Nothing Then DataGrid選択仕訳伝票.DataSource = New DataTable
+    End Sub
+
     Private Sub 備考_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 備考.TextChanged
         '備考変更時の処理    
         Try

@@ -106,10 +106,13 @@ Public Class JournalTests
     Public Sub ClickOnEmptySlipListPicksNothing()
         NewBooks()
         Dim f = OpenSlipForm("変更")
-        ' A mouse press on the empty list, as Mono's DataGrid takes it, then the click.
+        ' A mouse press on the empty list, as Mono's DataGrid takes it, then the click; then the
+        ' focus leaves the list.
+        f.ActiveControl = f.DataGrid選択仕訳伝票
         Dim cell As Drawing.Rectangle = f.DataGrid選択仕訳伝票.GetCellBounds(0, 0)
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGrid選択仕訳伝票, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
         GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGrid選択仕訳伝票, EventArgs.Empty})
+        f.ActiveControl = f.Button登録
         Assert.True(f.Visible)
         Assert.Equal("", Wrecs仕訳ID)
         f.Close()
