@@ -1091,8 +1091,8 @@ Public Class Form仕訳
                 wi = DataGrid選択仕訳伝票.CurrentRowIndex
                 DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
                 ' No slip is picked when the grid has no current row or no rows; Mono reports row 0
-                ' for an empty grid and a press there adds a blank row without a 仕訳ID.
-                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 OrElse IsDBNull(DataGrid選択仕訳伝票.Item(wi, 2)) Then
+                ' for an empty grid.
+                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then
                     DataGrid選択仕訳伝票.DataSource = Nothing
                     SInitBufW()
                 Else
@@ -1260,10 +1260,10 @@ Public Class Form仕訳
         End Select
     End Sub
 
-    Private Sub DataGrid選択仕訳伝票_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid選択仕訳伝票.Leave
-        ' Mono's DataGrid ends the edit of its list when the focus leaves it, so a cleared list
-        ' (DataSource = Nothing) gets an empty table first.
-        If DataGrid選択仕訳伝票.DataSource Is Nothing Then DataGrid選択仕訳伝票.DataSource = New DataTable
+    Private Sub DataGrid選択仕訳伝票_EnterLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid選択仕訳伝票.Enter, DataGrid選択仕訳伝票.Leave
+        ' Mono's DataGrid starts or ends an edit of its list when the focus enters or leaves it, and
+        ' fails on a cleared (DataSource = Nothing) or empty one; it gets a list that takes no rows.
+        If DataGrid選択仕訳伝票.DataSource Is Nothing OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then DataGrid選択仕訳伝票.DataSource = New Object() {}
     End Sub
 
     Private Sub 備考_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 備考.TextChanged

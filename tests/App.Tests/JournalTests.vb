@@ -106,15 +106,19 @@ Public Class JournalTests
     Public Sub ClickOnEmptySlipListPicksNothing()
         NewBooks()
         Dim f = OpenSlipForm("変更")
-        ' A mouse press on the empty list, as Mono's DataGrid takes it, then the click; then the
-        ' focus leaves the list.
-        f.ActiveControl = f.DataGrid選択仕訳伝票
-        Dim cell As Drawing.Rectangle = f.DataGrid選択仕訳伝票.GetCellBounds(0, 0)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGrid選択仕訳伝票, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
-        GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGrid選択仕訳伝票, EventArgs.Empty})
-        f.ActiveControl = f.Button登録
-        Assert.True(f.Visible)
-        Assert.Equal("", Wrecs仕訳ID)
+        Dim g = f.DataGrid選択仕訳伝票
+        ' The list before any slip exists, then after a date search finds none: the focus enters
+        ' the list, a mouse press on its first row as Mono's DataGrid takes it, the click, and the
+        ' focus leaves.
+        For Each search As Boolean In {False, True}
+            If search Then f.Button仕訳日検索.PerformClick()
+            f.ActiveControl = g
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
+            GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {g, EventArgs.Empty})
+            f.ActiveControl = f.Button登録
+            Assert.True(f.Visible)
+            Assert.Equal("", Wrecs仕訳ID)
+        Next
         f.Close()
     End Sub
 
