@@ -2,6 +2,7 @@
 ' the data table it is handed, and the viewer shows that table in a grid.
 Imports System
 Imports System.Collections.Generic
+Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Data
 
@@ -80,22 +81,11 @@ Public Class DataDefinition
 End Class
 
 Public Class FormulaFieldDefinitions
-    Private ReadOnly _items As New List(Of FormulaFieldDefinition)
+    Inherits ReadOnlyCollection(Of FormulaFieldDefinition)
 
     Friend Sub New()
+        MyBase.New(New List(Of FormulaFieldDefinition))
     End Sub
-
-    Public ReadOnly Property Count() As Integer
-        Get
-            Return _items.Count
-        End Get
-    End Property
-
-    Default Public ReadOnly Property Item(ByVal index As Integer) As FormulaFieldDefinition
-        Get
-            Return _items(index)
-        End Get
-    End Property
 End Class
 
 Public Class FormulaFieldDefinition
@@ -130,25 +120,11 @@ Public Class ReportDefinition
 End Class
 
 Public Class Sections
-    Private ReadOnly _items As New List(Of Section)
+    Inherits ReadOnlyCollection(Of Section)
 
     Friend Sub New()
+        MyBase.New(New List(Of Section))
     End Sub
-
-    Public ReadOnly Property Count() As Integer
-        Get
-            Return _items.Count
-        End Get
-    End Property
-
-    Default Public ReadOnly Property Item(ByVal index As Integer) As Section
-        Get
-            If index < 0 OrElse index >= _items.Count Then
-                Throw New ArgumentOutOfRangeException("index", "The report has no layout, so it has no sections.")
-            End If
-            Return _items(index)
-        End Get
-    End Property
 End Class
 
 Public Class Section

@@ -35,6 +35,10 @@ Public Class JournalTests
 
     Private Sub ClickGridRow(ByVal f As Form仕訳, ByVal row As Integer)
         f.DataGrid選択仕訳伝票.CurrentRowIndex = row
+        ClickGrid(f)
+    End Sub
+
+    Private Sub ClickGrid(ByVal f As Form仕訳)
         GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGrid選択仕訳伝票, EventArgs.Empty})
     End Sub
 
@@ -114,7 +118,7 @@ Public Class JournalTests
             If search Then f.Button仕訳日検索.PerformClick()
             f.ActiveControl = g
             GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
-            GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {g, EventArgs.Empty})
+            ClickGrid(f)
             f.ActiveControl = f.Button登録
             Assert.True(f.Visible)
             Assert.Equal("", Wrecs仕訳ID)
