@@ -33,8 +33,9 @@ Public Class Class科目検索
                 Kcmdstr_w.Parameters.AddWithValue("@wstr1", If(wstr1, ""))
                 Kcmdstr_w.Parameters.AddWithValue("@wstr2", If(wstr2, ""))
             End If
-            ' Fill appends to any rows already in Kdatatable, so the count below is the table's
-            ' total.
+            ' Kdatatable is emptied first, so the count below is this search's alone.
+            Kcmdstr_w.CommandText = wstr
+            If Kds.Tables.Contains("Kdatatable") Then Kds.Tables("Kdatatable").Clear()
             Kadpt_w.Fill(Kds, "Kdatatable")
             ct = Kds.Tables("Kdatatable").Rows.Count
             MsgBox("検索結果は" & ct & "件です")
@@ -60,6 +61,7 @@ Public Class Class科目検索
     WriteOnly Property Kclose()
         Set(ByVal Value)
             ct = Value
+            Kconn_w.Close()
         End Set
     End Property
 

@@ -31,6 +31,7 @@ Public Class Form事業情報
             MsgBox("Jconn error: 「はじめに」の内容を確認し、再インストールを行ってもうまくいかない場合は、お問合せください")
             sFormMENUE.Enabled = True
             Close()
+            Exit Sub
         End If
         If Jadptopen() = 0 Then
             Dim kaisyadatalen As Integer = jdskaisya.Tables("事業情報").Rows.Count
@@ -120,9 +121,9 @@ Public Class Form事業情報
         End If
     End Sub
     Private Sub キャンセルButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles キャンセルButton.Click
-        ' A blank name with a positive NO is treated as an abandoned draft. The row with that NO
-        ' is deleted, then its per-company tables are dropped.
-        If Trim(Wkaisya会社名) = "" And WkaisyaNO > 0 Then
+        ' A blank name with a positive NO that no stored row has is treated as an abandoned draft.
+        ' Its per-company tables are dropped; a stored company whose name box was cleared is kept.
+        If Trim(Wkaisya会社名) = "" And WkaisyaNO > 0 And jdskaisya.Tables("事業情報").Select("NO=" & WkaisyaNO).Length = 0 Then
             If JAactdelete(WkaisyaNO) = 0 Then
                 Call SJAactdelete(WkaisyaNO)
             End If
@@ -192,8 +193,8 @@ Public Class Form事業情報
                 If Wkaisya会社名が = Cmitouroku Then
                     If JAactinsert(Wkaisya会社名) = 0 Then
                         MsgBox("会社情報を新規に登録しました")
-                        ' The INSERT does not write the NO column, so kaisyaNO here comes from the
-                        ' buffer that JInitBufW filled.
+                        ' The INSERT writes the NO from the buffer that JInitBufW filled, so
+                        ' kaisyaNO here is the stored NO.
                         kaisyaNO = Format(WkaisyaNO, "000")
                         kaisyaname = Wkaisya会社名
                         Call JupdatetableDataGrid(kaisyaNO)
@@ -330,17 +331,19 @@ Public Class Form事業情報
         ' row.
         Wkaisya記入年月日 = dt
         sqlstr = _
-"INSERT INTO 事業情報(" & _
+"SET IDENTITY_INSERT 事業情報 ON; INSERT INTO 事業情報(NO," & _
 "会社名,会社フリガナ,郵便番号,都道府県,市区郡,町村番地,建物,電話,FAX,連絡先電話,MAIL,HP,創業年度,創立年月日," & _
 "決算月,資本金,代表者名,代表者フリガナ,営業分野,備考,記入年月日,RecordID) VALUES(" & _
-"@name,@furigana,@zip,@pref,@city,@town,@building,@tel,@fax,@contact,@mail,@hp,@founded,@established," & _
-"@closing,@capital,@rep,@repkana,@field,@note,@entered,@recordid) "
+"@no,@name,@furigana,@zip,@pref,@city,@town,@building,@tel,@fax,@contact,@mail,@hp,@founded,@established," & _
+"@closing,@capital,@rep,@repkana,@field,@note,@entered,@recordid); SET IDENTITY_INSERT 事業情報 OFF "
         Jadpt.InsertCommand = New SqlCommand()
         Jadpt.InsertCommand.CommandType = CommandType.Text
         Jadpt.InsertCommand.CommandText = sqlstr
         SetKaisyaParameters(Jadpt.InsertCommand, argname)
-        ' RecordID is written only on insert. The UPDATE leaves it unchanged.
+        ' RecordID is written only on insert. The UPDATE leaves it unchanged. NO is the buffer's, the
+        ' number the per-company tables were created under.
         Jadpt.InsertCommand.Parameters.AddWithValue("@recordid", NullToEmpty(WkaisyaRecordID))
+        Jadpt.InsertCommand.Parameters.AddWithValue("@no", WkaisyaNO)
         Jadpt.InsertCommand.Connection = Jconn
         Try
             Jadpt.InsertCommand.ExecuteNonQuery()
@@ -625,6 +628,7 @@ Public Class Form事業情報
         都道府県.Text = Wkaisya都道府県
         市区郡.Text = Wkaisya市区郡
         町村番地.Text = Wkaisya町村番地
+        建物名.Text = Wkaisya建物名
         電話.Text = Wkaisya電話
         FAX.Text = WkaisyaFAX
         連絡先電話.Text = Wkaisya連絡先電話
@@ -656,6 +660,7 @@ Public Class Form事業情報
             Wkaisya都道府県 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("都道府県").ToString)
             Wkaisya市区郡 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("市区郡").ToString)
             Wkaisya町村番地 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("町村番地").ToString)
+            Wkaisya建物名 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("建物").ToString)
             Wkaisya電話 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("電話").ToString)
             WkaisyaFAX = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("FAX").ToString)
             Wkaisya連絡先電話 = Trim(jdskaisya.Tables("事業情報").Rows(argNO).Item("連絡先電話").ToString)
@@ -701,6 +706,7 @@ Public Class Form事業情報
                         Wkaisya都道府県 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("都道府県").ToString)
                         Wkaisya市区郡 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("市区郡").ToString)
                         Wkaisya町村番地 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("町村番地").ToString)
+                        Wkaisya建物名 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("建物").ToString)
                         Wkaisya電話 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("電話").ToString)
                         WkaisyaFAX = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("FAX").ToString)
                         Wkaisya連絡先電話 = Trim(jdskaisya.Tables("事業情報").Rows(ii).Item("連絡先電話").ToString)

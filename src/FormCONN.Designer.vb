@@ -97,7 +97,7 @@ Partial Class FormCONN
 		Me.PCname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.PCname.Location = New System.Drawing.Point(120, 72)
 		Me.PCname.Name = "PCname"
-        Me.PCname.ReadOnly = True
+        Me.PCname.ReadOnly = False
 		Me.PCname.Size = New System.Drawing.Size(192, 23)
 		Me.PCname.TabIndex = 1
 		Me.PCname.Text = ""
@@ -144,7 +144,7 @@ Partial Class FormCONN
 		Me.USname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.USname.Location = New System.Drawing.Point(120, 208)
 		Me.USname.Name = "USname"
-        Me.USname.ReadOnly = True
+        Me.USname.ReadOnly = False
 		Me.USname.Size = New System.Drawing.Size(192, 22)
 		Me.USname.TabIndex = 3
 		Me.USname.Text = ""

@@ -596,10 +596,10 @@ Partial Public Class FormMENUE
                 stryear2 = nextdatestart.Year
 
 
-            Catch myx As SqlException
+            Catch myx As Exception
 
-                ' Only SqlException falls back to the whole-period range. Any other exception
-                ' leaves this method.
+                ' Any failure, such as an empty 決算月 or 創立年月日, falls back to the whole-period
+                ' range.
                 y = argdate.Year - 1
                 startdate = CDate(y.ToString & "/01/01")
                 lastmonth = argdate.Month

@@ -468,9 +468,9 @@ Partial Class Form仕訳
         'SqlSelectCommand1
         '
         Me.SqlSelectCommand1.CommandText = "SELECT TOP 100 PERCENT dbo.入力用仕訳伝票.日付, dbo.入力用仕訳伝票.仕訳ID, dbo.入力用仕訳" & _
-        "伝票.社員ID, dbo.入力用仕訳伝票.所属ID, dbo.入力用仕訳伝票.業務ID, dbo.入力用仕訳伝票.借方" & _
-        "金額1(+dbo.入力用仕訳伝票.借方金額2 + dbo.入力用仕訳伝票.借方金額3) AS 借方合計, dbo.入力用仕訳伝票" & _
-        ".貸方金額1(+dbo.入力用仕訳伝票.貸方金額2 + dbo.入力用仕訳伝票.貸方金額3) AS 貸方合計, dbo.入力用仕訳" & _
+        "伝票.社員ID, dbo.入力用仕訳伝票.所属ID, dbo.入力用仕訳伝票.業務ID, (dbo.入力用仕訳伝票.借方" & _
+        "金額1 + dbo.入力用仕訳伝票.借方金額2 + dbo.入力用仕訳伝票.借方金額3) AS 借方合計, (dbo.入力用仕訳伝票" & _
+        ".貸方金額1 + dbo.入力用仕訳伝票.貸方金額2 + dbo.入力用仕訳伝票.貸方金額3) AS 貸方合計, dbo.入力用仕訳" & _
         "伝票.備考, dbo.入力用仕訳伝票.記入日, dbo.入力用仕訳伝票.RecordID, dbo.社員表.MemberName AS" & _
         " 社員名, dbo.所属表.ProjectName AS 所属名, dbo.業務表.業務名 FROM  dbo.入力用仕訳伝票 LEFT OUTER JOIN" & _
         " dbo.業務表 ON dbo.入力用仕訳伝票.業務ID = dbo.業務表.業務ID LEFT OUTER JOIN dbo.所属表 ON " & _
@@ -482,8 +482,7 @@ Partial Class Form仕訳
         '
         'SqlConnection1
         '
-        Me.SqlConnection1.ConnectionString = "data source=dbserver.example;initial catalog=簿記DB;persist security info=False;user id=sa;workst" & _
-        "ation id=dbserver.example;packet size=4096"
+        Me.SqlConnection1.ConnectionString = wConnectionString
         '
         'SqlDataAdapter1
         '

@@ -623,8 +623,8 @@ Public Class Form仕訳
         'wID2とぶつかる古い仕訳データは削除を行う
         strSQL = "DELETE FROM 入力用仕訳伝票" & argNO & " WHERE 仕訳ID=@id2 "
         Dim Fcommand As SqlClient.SqlCommand
-        ' Each of the four statements swallows its own exception. The function returns 0 whenever
-        ' the reload below succeeds, even if the insert did not run.
+        ' The first three statements swallow their own exceptions. A failed insert returns -1
+        ' after putting the current row back; otherwise 0 is returned whenever the reload succeeds.
         Try
             Fcommand = New SqlClient.SqlCommand(strSQL)
             Fcommand.Connection = Fconnection
@@ -684,6 +684,14 @@ Public Class Form仕訳
             SAddInsertParams(Fcommand, parID)
             Fcommand.ExecuteNonQuery()
         Catch ex As Exception
+            ' The current row goes back under parID, so the voucher is not lost, and the caller is
+            ' told that nothing was changed.
+            Fcommand = New SqlClient.SqlCommand("UPDATE 入力用仕訳伝票" & argNO & " SET 仕訳ID=@id WHERE 仕訳ID=@id1 ", Fconnection)
+            SAddParam(Fcommand, "@id", parID)
+            SAddParam(Fcommand, "@id1", wID3)
+            Fcommand.ExecuteNonQuery()
+            Fconnection.Close()
+            Return -1
         End Try
         'dataset1に対する処理
         strSQL = "SELECT * FROM 入力用仕訳伝票" & argNO & " WHERE 仕訳ID LIKE @id + '%' "
@@ -703,6 +711,7 @@ Public Class Form仕訳
             Sds.Clear()
             Fadapter.Fill(Sds, "仕訳伝票" & argNO)
         Catch ex As Exception
+            Fconnection.Close()
             Return -1
         Finally
             Fadapter.Dispose()
@@ -783,6 +792,7 @@ Public Class Form仕訳
             Sds.Clear()
             Fadapter.Fill(Sds, "仕訳伝票" & argNO)
         Catch ex As Exception
+            Fconnection.Close()
             Return -1
         Finally
             Fadapter.Dispose()
@@ -844,8 +854,8 @@ Public Class Form仕訳
                         Wrecs仕訳ID = ""
                         仕訳ID.Text = Wrecs仕訳ID
                     Case "決算入力"
-                        ' In 決算入力, nothing is rebuilt while the typed date equals dt.
-                        If dt = Wrecs日付 Then
+                        ' In 決算入力, nothing is rebuilt while the ID already belongs to the typed date.
+                        If Microsoft.VisualBasic.Left(Wrecs仕訳ID, 8) = Format(Wrecs日付, "yyyyMMdd") Then
                             Exit Sub
                         End If
                         Wrecs仕訳ID = SgetID(Wrecs日付, "3")
@@ -1372,8 +1382,8 @@ Public Class Form仕訳
     End Sub
 
     ''' <summary>
-    ''' Unlike 日付_TextChanged, this rebuilds the 決算入力 ID even when the date equals dt. An invalid
-    ''' date also clears wDataSet and the grid.
+    ''' Unlike 日付_TextChanged, this rebuilds the 決算入力 ID even when the ID already belongs to the
+    ''' date. An invalid date also clears wDataSet and the grid.
     ''' </summary>
     Private Sub Button仕訳日検索_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button仕訳日検索.Click
         '日付検索処理

@@ -356,8 +356,7 @@ Partial Class Form科目検索
         '
         'SqlConnection1
         '
-        Me.SqlConnection1.ConnectionString = "data source=dbhost.example;initial catalog=簿記DB;persist security info=False;user id=sa;w" & _
-            "orkstation id=dbhost.example;packet size=4096"
+        Me.SqlConnection1.ConnectionString = wConnectionString
         '
         'GroupBox科目内容
         '

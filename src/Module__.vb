@@ -96,9 +96,9 @@ Module Module仕訳
     ''' <summary>
     ''' Loads table 仕訳伝票 from the XML file argxml and inserts each of its rows into the company
     ''' table. Column names come from the XML and are bracket-quoted. Every value is sent as a
-    ''' string parameter, which SQL Server converts to the column type. Each row is a separate
-    ''' statement with no transaction, so a failure returns -1 with the earlier rows already stored.
-    ''' An empty table inserts nothing and returns 0.
+    ''' string parameter, which SQL Server converts to the column type, or as NULL when missing.
+    ''' Each row is a separate statement with no transaction, so a failure returns -1 with the
+    ''' earlier rows already stored. An empty table inserts nothing and returns 0.
     ''' </summary>
     Public Function Sadptinsert(ByVal argNO As String, ByVal argxml As String) As Integer
         Dim Sdswk As New DataSet
@@ -128,7 +128,8 @@ Module Module仕訳
                     ' rejects explicit values for it while IDENTITY_INSERT is off.
                     StrColumn += "[" & Replace(Sdswk.Tables("仕訳伝票").Columns.Item(cntc).ColumnName, "]", "]]") & "]"
                     StrValue += "@p" & cntc
-                    Scmd.Parameters.Add(New SqlClient.SqlParameter("@p" & cntc, CStr("" & Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc))))
+                    ' A field missing from the row stays NULL; empty text would not convert to a number.
+                    Scmd.Parameters.Add(New SqlClient.SqlParameter("@p" & cntc, If(IsDBNull(Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc)), CObj(DBNull.Value), CStr("" & Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc)))))
                     If cntc < scol - 1 Then
                         StrColumn += ","
                         StrValue += ","
@@ -413,6 +414,7 @@ Module Module仕訳
             ' Adding to Databases is the step that creates the database, so its files and name
             ' must be set before this line.
             SqlSer.Databases.Add(sqlDB)
+            SqlSer.DisConnect()
 
         Catch ex
         End Try
@@ -554,7 +556,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳1")
         Catch ex1
-            Dim Sdrop1 As String = "drop view 総勘定元帳v1"
+            Dim Sdrop1 As String = "drop view IF EXISTS 総勘定元帳v1"
             Sadpt.SelectCommand.CommandText = Sdrop1
             Sadpt.Fill(Sds)
         Finally
@@ -587,7 +589,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳2")
         Catch ex2
-            Dim Sdrop As String = "drop view 総勘定元帳v2"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳v2"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
         Finally
@@ -620,7 +622,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳3")
         Catch ex3
-            Dim Sdrop As String = "drop view 総勘定元帳v3"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳v3"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
         Finally
@@ -653,7 +655,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳4")
         Catch ex4
-            Dim Sdrop As String = "drop view 総勘定元帳v4"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳v4"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
         Finally
@@ -686,7 +688,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳5")
         Catch ex5
-            Dim Sdrop As String = "drop view 総勘定元帳v5"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳v5"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
         Finally
@@ -719,7 +721,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳6")
         Catch ex6
-            Dim Sdrop As String = "drop view 総勘定元帳v6"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳v6"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
         Finally
@@ -742,7 +744,7 @@ Module Module仕訳
             Sadpt.SelectCommand.CommandText = Sview
             Sadpt.Fill(Sds, "総勘定元帳vu")
         Catch ex7
-            Dim Sdrop As String = "drop view 総勘定元帳vu"
+            Dim Sdrop As String = "drop view IF EXISTS 総勘定元帳vu"
             Sadpt.SelectCommand.CommandText = Sdrop
             Sadpt.Fill(Sds)
 
@@ -1088,7 +1090,7 @@ Module Module仕訳
                 ' net 800 and income net 1000 give a credit of 200.
                 If Scrsum - Sdbsum > 0 Then
                     SRw = Sdt.NewRow
-                    SRw("仕訳ID") = SgetID((datestart), "6")
+                    SRw("仕訳ID") = SgetIDadd(Sid)
                     SRw("仕訳明細NO") = 0
                     SRw("日付") = datestart
                     SRw("科目ID") = "350"
@@ -1101,7 +1103,7 @@ Module Module仕訳
                     Sdt.Rows().Add(SRw)
                 ElseIf Sdbsum - Scrsum > 0 Then
                     SRw = Sdt.NewRow
-                    SRw("仕訳ID") = SgetID((datestart), "6")
+                    SRw("仕訳ID") = SgetIDadd(Sid)
                     SRw("仕訳明細NO") = 0
                     SRw("日付") = datestart
                     SRw("科目ID") = "350"

@@ -57,14 +57,14 @@ Namespace siwake
             scom.CommandType = CommandType.Text
 
             wDataSet.Clear()
-            ' The XML must hold a table named 勘定科目表 with all seven columns. These two lines are
-            ' outside any Try, so a missing file or table throws to the caller.
-            wDataSet.ReadXml(CDir & "XML\kamoku.xml")
-            imax = wDataSet.Tables("勘定科目表").Rows.Count
-            ' Rows are inserted one by one with no transaction. A failing row stops the loop with
-            ' -1 and leaves the earlier rows in the table. Examples are a duplicate 科目ID and
-            ' 補助科目ID pair, or a value longer than its char column.
+            ' The XML must hold a table named 勘定科目表 with all seven columns. A missing file or
+            ' table ends the load with -1, as a failing row does.
             Try
+                wDataSet.ReadXml(CDir & "XML\kamoku.xml")
+                imax = wDataSet.Tables("勘定科目表").Rows.Count
+                ' Rows are inserted one by one with no transaction. A failing row stops the loop
+                ' with -1 and leaves the earlier rows in the table. Examples are a duplicate 科目ID
+                ' and 補助科目ID pair, or a value longer than its char column.
                 For imin = 0 To imax - 1
                     datin = "INSERT INTO 勘定科目表(科目ID,補助科目ID,科目区分,科目名,科目名English,RecordID,科目内容) VALUES(" & _
                             "@p1,@p2,@p3,@p4,@p5,@p6,@p7)"

@@ -18,6 +18,11 @@ Namespace SQLDMO
             Me.Login = login
             Me.Password = password
         End Sub
+
+        ''' <summary>Forgets the login that Connect kept.</summary>
+        Public Sub DisConnect()
+            ServerName = Nothing : Login = Nothing : Password = Nothing
+        End Sub
     End Class
 
     Public Class Databases

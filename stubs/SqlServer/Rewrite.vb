@@ -98,6 +98,8 @@ Friend Module Rewriter
     End Function
 
     Private Function RewriteOne(s As String) As List(Of String)
+        ' MariaDB takes an explicit value for an AUTO_INCREMENT column without this option
+        If Regex.IsMatch(s, "^SET\s+IDENTITY_INSERT\b", Opt) Then Return New List(Of String)
         ' dbo schema prefixes: siwake.dbo.t -> siwake.t, dbo.t -> t
         s = Regex.Replace(s, "(?<![\w$#])dbo\s*\.\s*(?=[\w\uE002])", "", Opt)
         s = Regex.Replace(s, "\bTOP\s+100\s+PERCENT\b\s*", "", Opt)

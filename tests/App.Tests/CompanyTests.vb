@@ -77,6 +77,12 @@ Public Class CompanyTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM 入力用仕訳伝票100")))
         Assert.Equal("100", m.LabelkaisyaNO.Text)
         Assert.Equal("一号商事", m.Labelkaisyaname.Text)
+        ' With the server out of reach, the form says so once and closes.
+        wConnectionString = "server=127.0.0.1,1;database=" & TestDB & ";uid=sa;pwd="
+        Using d As New Dialogs
+            Assert.True(New Form事業情報().IsDisposed)
+            Assert.Equal(1, d.Texts.Count)
+        End Using
     End Sub
 
     <Fact>
@@ -114,15 +120,22 @@ Public Class CompanyTests
         Dim m = Menu()
         NewCompany("一号商事", 3)
         NewCompany("二号工業", 12)
+        Using New Dialogs
+            Dim f = Open()
+            f.建物名.Text = "二号ビル"
+            f.確定Button.PerformClick()
+        End Using
         Using d As New Dialogs
             Dim f = Open()
+            Assert.Equal("二号ビル", f.建物名.Text)
             f.ListBox事業.SelectedIndex = f.ListBox事業.Items.IndexOf("一号商事")
+            Assert.Equal("", f.建物名.Text)
             f.会社名.Text = "一号物産"
             f.決算月.Text = "9"
             f.確定Button.PerformClick()
             Assert.Contains(d.Texts, Function(t) t.Contains("会社情報を更新しました"))
         End Using
-        Assert.Equal("100|一号物産|9,101|二号工業|12", Column("CONCAT_WS('|',NO,会社名,決算月) ORDER BY NO) FROM 事業情報"))
+        Assert.Equal("100|一号物産|9|,101|二号工業|12|二号ビル", Column("CONCAT_WS('|',NO,会社名,決算月,建物) ORDER BY NO) FROM 事業情報"))
         Assert.Equal("100", m.LabelkaisyaNO.Text)
         Assert.Equal("一号物産", m.Labelkaisyaname.Text)
     End Sub
@@ -134,6 +147,11 @@ Public Class CompanyTests
         NewCompany("二号工業", 12)
         Using d As New Dialogs
             Dim f = Open()
+            ' A picked company whose name box is cleared is kept on キャンセル.
+            f.ListBox事業.SelectedIndex = f.ListBox事業.Items.IndexOf("一号商事")
+            f.会社名.Text = ""
+            f.キャンセルButton.PerformClick()
+            f = Open()
             f.ListBox事業.SelectedIndex = f.ListBox事業.Items.IndexOf("二号工業")
             f.削除Button.PerformClick()
             Assert.Contains(d.Texts, Function(t) t.Contains("削除してよろしいですか"))
@@ -142,6 +160,11 @@ Public Class CompanyTests
         Dim tables = Column("table_name ORDER BY table_name) FROM information_schema.tables WHERE table_schema='" & TestDB & "' AND table_name LIKE '%10_'")
         Assert.Equal("入力用仕訳伝票100,所属表100,業務表100,社員表100", tables)
         Assert.Equal("100", m.LabelkaisyaNO.Text)
+        ' The next new company is stored under the number its tables were made with.
+        NewCompany("三号物産", 6)
+        Assert.Equal("100,101", Column("NO ORDER BY NO) FROM 事業情報"))
+        Assert.Equal("山田太郎", Column("氏名) FROM 社員表101"))
+        Assert.Equal("101", m.LabelkaisyaNO.Text)
     End Sub
 
     <Fact>

@@ -69,6 +69,8 @@ Public Class LedgerTests
 
     <Fact>
     Public Sub TrialBalanceShowsLedgerTotalsAndTheirReports()
+        ' Before any slip table exists the ledger cannot be built, and that is reported, not thrown.
+        Assert.Equal(-1, SactunionTvu())
         Dim menu As FormMENUE = StartWithExample()
         menu.Option合計試算表.PerformClick()
         menu.Commandスタート.PerformClick()

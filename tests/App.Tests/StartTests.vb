@@ -30,6 +30,17 @@ Public Class StartTests
         Assert.Equal(9, jdskamoku.Tables("勘定科目表").Rows.Count)
         Assert.Equal(9, CInt(Scalar("SELECT COUNT(*) FROM 勘定科目表")))
         menu.Dispose()
+        ' The server and user boxes take typed text.
+        Dim c As New FormCONN
+        c.Show()
+        For Each box In {c.PCname, c.USname}
+            For Each ch As Char In "srv1"
+                Dim m = Message.Create(box.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)
+                box.GetType().GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {m})
+            Next
+        Next
+        Assert.Equal({"srv1", "srv1"}, {c.DataSourceString, c.UserIDString})
+        c.Dispose()
     End Sub
 
 End Class
