@@ -135,8 +135,8 @@ Public Class Form仕訳決算
                         add年 = selectnextm \ 12
                         nextm = 1
                     Else
-                        add年 = 1
-                        selectnextm = selectnextm - 12
+                        add年 = selectnextm \ 12
+                        selectnextm = selectnextm Mod 12
                         nextm = selectnextm + 1
                     End If
 
@@ -194,12 +194,12 @@ Public Class Form仕訳決算
                 If selectnextm < 12 Then
                     add年 = 0
                     nextm = selectnextm + 1
-                ElseIf selectnextm = 12 Then
-                    add年 = 1
+                ElseIf selectnextm Mod 12 = 0 Then
+                    add年 = selectnextm \ 12
                     nextm = 1
                 Else
-                    add年 = 1
-                    selectnextm = selectnextm - 12
+                    add年 = selectnextm \ 12
+                    selectnextm = selectnextm Mod 12
                     nextm = selectnextm + 1
                 End If
                 nextdatestart = Format(thisy + add年, "0000") & "/" & nextm.ToString & "/01"
@@ -269,7 +269,7 @@ Public Class Form仕訳決算
                 nextm = 1
             Else
                 add年 = selectnextm \ 12
-                selectnextm = selectnextm - 12
+                selectnextm = selectnextm Mod 12
                 nextm = selectnextm + 1
             End If
             nextdatestart = Format(thisy + add年, "0000") & "/" & nextm.ToString & "/01"

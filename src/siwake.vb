@@ -127,7 +127,7 @@ Public Class Form仕訳整理
                         If iMonth2 Mod 12 = 0 Then
                             iNextMonth = 1
                         Else
-                            iMonth2 = iMonth2 - 12
+                            iMonth2 = iMonth2 Mod 12
                             iNextMonth = iMonth2 + 1
                         End If
                     End If
@@ -188,11 +188,11 @@ Public Class Form仕訳整理
                     ' month was already stored in datestart above.
                     iMonth1 = iMonth2 + 1
                 Else
-                    iAddYear = 1
-                    If iMonth2 = 12 Then
+                    iAddYear = iMonth2 \ 12
+                    If iMonth2 Mod 12 = 0 Then
                         iMonth1 = 1
                     Else
-                        iMonth2 = iMonth2 - 12
+                        iMonth2 = iMonth2 Mod 12
                         iMonth1 = iMonth2 + 1
                     End If
                 End If
@@ -251,13 +251,13 @@ Public Class Form仕訳整理
                         iAddYear = 0
                         iMonth1 = iMonth2 + 1
                     Else
-                        ' Integer division: 12 to 23 add one year and 24 adds two. Month 24 gives
+                        ' Integer division: 12 to 23 add one year, 24 and 25 add two. Month 24 gives
                         ' 1 January two years on, so dateend is 31 December of the next year.
                         iAddYear = iMonth2 \ 12
                         If iMonth2 Mod 12 = 0 Then
                             iMonth1 = 1
                         Else
-                            iMonth2 = iMonth2 - 12
+                            iMonth2 = iMonth2 Mod 12
                             iMonth1 = iMonth2 + 1
                         End If
                     End If
