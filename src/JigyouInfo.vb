@@ -253,7 +253,7 @@ Namespace siwake
             rret = argcls.openadpt
             If rret <> 0 Then
                 argcls.setwtname = "業務表"
-                If Not argkaisyaNO = "" And argcls.openadpt = 0 Then
+                If Not argkaisyaNO = "" And argcls.openwadpt = 0 Then
                     ' 事業IDで open できない場合
                     ' 00 で open できた場合
 
@@ -325,7 +325,7 @@ Namespace siwake
             rret = argcls.openadpt
             If rret <> 0 Then
                 argcls.setwtname = "所属表"
-                If Not argkaisyaNO = "" And argcls.openadpt = 0 Then
+                If Not argkaisyaNO = "" And argcls.openwadpt = 0 Then
                     ' 事業IDで open できない場合
                     ' 00 で open できた場合
 

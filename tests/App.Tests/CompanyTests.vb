@@ -228,6 +228,9 @@ Public Class CompanyTests
             ' Entered on three days; 事業情報 is then read newest first.
             dt = #1/10/2026# : NewCompany("一号商事", 3)
             dt = #2/10/2026# : NewCompany("二号工業", 12)
+            ' Base tables with no number are the template of a new company's tables.
+            Scalar("SELECT * INTO 業務表 FROM 業務表101") : Scalar("DELETE FROM 業務表 WHERE 業務ID='01'")
+            Scalar("SELECT * INTO 所属表 FROM 所属表101") : Scalar("UPDATE 所属表 SET 所属名='本店'")
             dt = #3/10/2026# : NewCompany("三号物産", 6)
         Finally
             dt = Date.Today
@@ -235,6 +238,8 @@ Public Class CompanyTests
         Assert.Equal("100|一号商事,101|二号工業,102|三号物産", Column("CONCAT_WS('|',NO,会社名) ORDER BY NO) FROM 事業情報"))
         Assert.Equal("102", kaisyaNO)
         Assert.Equal("山田太郎", Column("氏名) FROM 社員表102"))
+        Assert.Equal("YS", Column("業務ID) FROM 業務表102"))
+        Assert.Equal("本店", Column("所属名) FROM 所属表102"))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM 入力用仕訳伝票102")))
     End Sub
 
