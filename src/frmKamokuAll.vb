@@ -13,7 +13,8 @@ Public Class Form勘定科目表
 
     ''' <summary>
     ''' Update and delete match every original column, so a row changed in the database since
-    ''' loading affects nothing and Update throws, skipping the rebuild and the close.
+    ''' loading affects nothing and Update throws, skipping the rebuild and the close; the error
+    ''' is shown.
     ''' </summary>
     Private Sub Button更新_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button更新.Click
 
@@ -30,7 +31,7 @@ Public Class Form勘定科目表
             Me.Close()
 
         Catch exp As Exception
-
+            MsgBox(exp.Message)
         End Try
 
     End Sub

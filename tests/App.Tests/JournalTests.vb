@@ -183,6 +183,17 @@ Public Class JournalTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM 勘定科目表 WHERE 科目ID='201'")))
         Assert.Equal("雑費", Scalar("SELECT 科目名 FROM 勘定科目表 WHERE 科目ID='601'"))
         Assert.False(f.Visible)
+        ' A row changed in the database since loading is not saved; the editor says so and stays.
+        f = New Form勘定科目表
+        f.Show()
+        Scalar("UPDATE 勘定科目表 SET 科目名='現金' WHERE 科目ID='101'")
+        f.DataSetKamoku1.勘定科目表.Rows.Find({"101", "00"})("科目名") = "小口現金"
+        Using d As New Dialogs
+            f.Button更新.PerformClick()
+            Assert.Single(d.Texts)
+        End Using
+        Assert.True(f.Visible)
+        f.Close()
     End Sub
 
     <Fact>
