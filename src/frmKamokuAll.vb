@@ -139,6 +139,7 @@ Public Class Form勘定科目表
         Catch exp As Exception
             dsKT.Dispose()
             dvKT.Dispose()
+            Throw
 
         Finally
 
