@@ -298,7 +298,9 @@ Public Class Class事業
                 adpt.SelectCommand.Connection = Hconn
                 adpt.SelectCommand.CommandType = CommandType.Text
                 adpt.SelectCommand.CommandText = wstr
-                ' Fill adds to rows already in ds unless the table has a primary key to merge on.
+                ' Fill adds to rows already in ds unless the table has a primary key to merge on,
+                ' so ds is cleared first, as openadpt does.
+                ds.Clear()
                 adpt.Fill(ds, tname)
             Catch ex As Exception
                 Return (-1)

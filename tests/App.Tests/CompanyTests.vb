@@ -77,6 +77,13 @@ Public Class CompanyTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM 入力用仕訳伝票100")))
         Assert.Equal("100", m.LabelkaisyaNO.Text)
         Assert.Equal("一号商事", m.Labelkaisyaname.Text)
+        ' Seeding a table already loaded reloads it in place of its old rows.
+        Dim c As New Class事業, ds As New DataSet
+        c.settname = "社員表100" : c.setwtname = "社員表" : c.setds = ds : c.setadpt = New SqlClient.SqlDataAdapter
+        c.insertxml = CDir & "XML\syain.xml"
+        Assert.Equal({0, 0, 0}, {c.openconn, c.openadpt, c.insert})
+        c.closeconn()
+        Assert.Equal(2, ds.Tables("社員表100").Rows.Count)
     End Sub
 
     <Fact>
