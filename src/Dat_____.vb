@@ -11,7 +11,7 @@ Public Class DataForm勘定科目表
 
     Private Sub btnCancelAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancelAll.Click
         ' Pending changes are reverted before closing, so nothing is saved.
-        objDataset勘定科目表.RejectChanges()
+        jdskamoku.Tables("勘定科目表").RejectChanges()
         Call Me.Close()
     End Sub
 
@@ -62,7 +62,7 @@ Public Class DataForm勘定科目表
         j = grd勘定科目表.CurrentCell.ColumnNumber
 
         ' Grid row and column indexes are used directly as table row and column indexes.
-        jdskamoku.Tables("勘定科目表").Rows(i).Item(j) = grd勘定科目表.CurrentCell.ToString
+        jdskamoku.Tables("勘定科目表").Rows(i).Item(j) = grd勘定科目表.Item(i, j)
     End Sub
 
     Public Sub New()
