@@ -20,8 +20,8 @@ Public Class DataForm勘定科目表
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
-        ' KAupdate returns 0 on success and -1 on any exception, so the form stays open with its
-        ' edits when saving fails.
+        ' KAupdate returns 0 on success and -1 on any exception, which it shows, so the form stays
+        ' open with its edits when saving fails.
         If KAupdate() = 0 Then
             Me.Close()
         End If
@@ -36,9 +36,9 @@ Public Class DataForm勘定科目表
 
             RowCell = grd勘定科目表.CurrentCell.RowNumber
             ColumnCell = grd勘定科目表.CurrentCell.ColumnNumber
-            For i = 0 To RowCell - 1
+            For i = 0 To RowCell
                 For j = 0 To ColumnCell
-                    jdskamoku.Tables("勘定科目表").Rows(RowCell).Item(ColumnCell) = grd勘定科目表.Item(RowCell, ColumnCell)
+                    jdskamoku.Tables("勘定科目表").Rows(i).Item(j) = grd勘定科目表.Item(i, j)
                 Next j
             Next i
 
@@ -48,6 +48,7 @@ Public Class DataForm勘定科目表
 
             Return (0)
         Catch ex As Exception
+            MsgBox(ex.Message)
             Return (-1)
         Finally
         End Try
