@@ -156,6 +156,19 @@ Public Class JournalTests
         s.科目ID.Text = "15"
         s.Button科目番号検索.PerformClick()
         Assert.Equal("備品", s.科目名表示.Text)
+        ' Searches that find nothing leave the grid empty (category) or unbound (number): the focus
+        ' enters it, a mouse press on its first row, the click, and the focus leaves.
+        For Each search As Button In {s.Button科目区分検索, s.Button科目番号検索}
+            s.科目区分.Text = "Z"
+            s.科目ID.Text = "999"
+            search.PerformClick()
+            Dim shown As String = s.科目名表示.Text
+            s.ActiveControl = s.DataGrid科目検索
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.DataGrid科目検索, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
+            GetType(Form科目検索).GetMethod("DataGrid科目検索_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s, {s.DataGrid科目検索, EventArgs.Empty})
+            s.ActiveControl = s.Button確定
+            Assert.Equal(shown, s.科目名表示.Text)
+        Next
         s.科目名.Text = "現"
         s.Button科目名検索.PerformClick()
         s.Button確定.PerformClick()
