@@ -447,9 +447,10 @@ namespace Siwake
 		/// </summary>
 		private void lstKari_DragDrop(object sender, DragEventArgs e)
 		{
-			if (e.Data.GetDataPresent(DataFormats.Text))
+			int iPoint;
+			if (e.Data.GetDataPresent(DataFormats.Text) && int.TryParse((string)(e.Data.GetData(DataFormats.Text)), out iPoint))
 			{
-				iKari += int.Parse((string)(e.Data.GetData(DataFormats.Text)));
+				iKari += iPoint;
 				SiwakeShow(1, iKari);
 				CheckAnswer();
 			}
@@ -476,9 +477,10 @@ namespace Siwake
 		/// </summary>
 		private void lstKasi_DragDrop(object sender, DragEventArgs e)
 		{
-			if (e.Data.GetDataPresent(DataFormats.Text))
+			int iPoint;
+			if (e.Data.GetDataPresent(DataFormats.Text) && int.TryParse((string)(e.Data.GetData(DataFormats.Text)), out iPoint))
 			{
-				iKasi += int.Parse((string)(e.Data.GetData(DataFormats.Text)));
+				iKasi += iPoint;
 				SiwakeShow(2, iKasi);
 				CheckAnswer();
 			}
