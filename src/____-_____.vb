@@ -46,7 +46,7 @@ Partial Public Class Form貸借対照表
                     crFFdef.Text = "'" & formulavalue & "'"
 
                 Case "kaisyaname"
-                    formulavalue = Trim(kaisyaname)
+                    formulavalue = Replace(Trim(kaisyaname), "'", "''")
                     crFFdef.Text = "'" & formulavalue & "'"
 
             End Select
