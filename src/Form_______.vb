@@ -43,6 +43,11 @@ Public Class Form合計残高試算表
         Me.CrystalReportViewer合計残高試算表.ReportSource = crhyo
     End Sub
 
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form合計残高試算表_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        crhyo.Dispose()
+    End Sub
+
     Private Sub CrystalReportViewer合計試算表_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub

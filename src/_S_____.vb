@@ -58,6 +58,11 @@ Partial Public Class Form損益計算書
         CrystalReportViewer損益計算書.ReportSource = crhyo
     End Sub
 
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form損益計算書_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        crhyo.Dispose()
+    End Sub
+
     Private crhyo As CrystalReport損益計算書
     Private crFFdefs As FormulaFieldDefinitions
     Private crFFdef As FormulaFieldDefinition
