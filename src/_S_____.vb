@@ -46,7 +46,7 @@ Partial Public Class Form損益計算書
                     crFFdef.Text = "'" & formulavalue & "'"
 
                 Case "kaisyaname"
-                    formulavalue = Trim(kaisyaname)
+                    formulavalue = Replace(Trim(kaisyaname), "'", "''")
                     crFFdef.Text = "'" & formulavalue & "'"
 
             End Select
@@ -56,6 +56,11 @@ Partial Public Class Form損益計算書
 
         crhyo.SetDataSource(sdsprintS.Tables("損益計算書"))
         CrystalReportViewer損益計算書.ReportSource = crhyo
+    End Sub
+
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form損益計算書_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        crhyo.Dispose()
     End Sub
 
     Private crhyo As CrystalReport損益計算書
