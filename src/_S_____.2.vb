@@ -22,5 +22,10 @@ Partial Public Class Form総勘定元帳
 
     End Sub
 
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form総勘定元帳_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        CrystalReportViewer総勘定元帳.ReportSource.Dispose()
+    End Sub
+
 End Class
 End Namespace

@@ -23,5 +23,10 @@ Partial Public Class Form清算表
 
     End Sub
 
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form清算表_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        CrystalReportViewer清算表.ReportSource.Dispose()
+    End Sub
+
 End Class
 End Namespace

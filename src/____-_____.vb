@@ -66,5 +66,10 @@ Partial Public Class Form貸借対照表
     Private formulaname As String
     Private formulaloop As Integer
 
+    ' The report document goes with the form; each opening builds a new one.
+    Private Sub Form貸借対照表_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        crhyo.Dispose()
+    End Sub
+
 End Class
 End Namespace
