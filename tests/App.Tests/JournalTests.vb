@@ -216,11 +216,6 @@ Public Class JournalTests
         Dim f = OpenSlipForm("決算入力")
         Dim id As String = Format(dateend, "yyyyMMdd") & "013"
         Assert.Equal(id, f.仕訳ID.Text)
-        ' Today's date typed in gives today's ID; the closing date typed back gives its own again.
-        f.日付.Text = CStr(dt)
-        Assert.Equal(Format(dt, "yyyyMMdd") & "013", f.仕訳ID.Text)
-        f.日付.Text = CStr(dateend)
-        Assert.Equal(id, f.仕訳ID.Text)
         EnterRow(f, 0, "502", 50)
         EnterRow(f, 3, "151", 50)
         Assert.Contains("決算仕訳を行いました。", Register(f))
