@@ -42,6 +42,11 @@ Public Class JournalTests
         GetType(Form仕訳).GetMethod("DataGrid選択仕訳伝票_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGrid選択仕訳伝票, EventArgs.Empty})
     End Sub
 
+    ' A mouse press on a list's first row, as Mono's DataGrid takes it.
+    Private Sub PressFirstRow(ByVal g As DataGrid)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
+    End Sub
+
     <Fact>
     Public Sub NewEntryStoresBalancedSlipAndListsIt()
         NewBooks()
@@ -117,7 +122,7 @@ Public Class JournalTests
         For Each search As Boolean In {False, True}
             If search Then f.Button仕訳日検索.PerformClick()
             f.ActiveControl = g
-            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
+            PressFirstRow(g)
             ClickGrid(f)
             f.ActiveControl = f.Button登録
             Assert.True(f.Visible)
@@ -164,7 +169,7 @@ Public Class JournalTests
             search.PerformClick()
             Dim shown As String = s.科目名表示.Text
             s.ActiveControl = s.DataGrid科目検索
-            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.DataGrid科目検索, {New MouseEventArgs(MouseButtons.Left, 1, 100, 45, 0)})
+            PressFirstRow(s.DataGrid科目検索)
             GetType(Form科目検索).GetMethod("DataGrid科目検索_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s, {s.DataGrid科目検索, EventArgs.Empty})
             s.ActiveControl = s.Button確定
             Assert.Equal(shown, s.科目名表示.Text)
