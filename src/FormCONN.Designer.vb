@@ -12,13 +12,13 @@ Partial Class FormCONN
 	'Windows フォーム デザイナで必要です。
 	Private components As System.ComponentModel.IContainer
 	
-	Friend WithEvents LabeUSname As System.Windows.Forms.Label
+	Friend WithEvents LabelUSname As System.Windows.Forms.Label
 	Friend WithEvents Button終了 As System.Windows.Forms.Button
 	Friend WithEvents Button進む As System.Windows.Forms.Button
 	Friend WithEvents LabelDBname As System.Windows.Forms.Label
 	Friend WithEvents Buttonキャンセル As System.Windows.Forms.Button
 	Friend WithEvents DBname As System.Windows.Forms.TextBox
-	Friend WithEvents LabePCname As System.Windows.Forms.Label
+	Friend WithEvents LabelPCname As System.Windows.Forms.Label
 	Friend WithEvents PCname As System.Windows.Forms.TextBox
 	Friend WithEvents LabelPass As System.Windows.Forms.Label
 	Friend WithEvents USname As System.Windows.Forms.TextBox
@@ -31,11 +31,11 @@ Partial Class FormCONN
 		Me.Button進む = New System.Windows.Forms.Button
 		Me.LabelDBname = New System.Windows.Forms.Label
 		Me.DBname = New System.Windows.Forms.TextBox
-		Me.LabePCname = New System.Windows.Forms.Label
+		Me.LabelPCname = New System.Windows.Forms.Label
 		Me.PCname = New System.Windows.Forms.TextBox
 		Me.LabelPass = New System.Windows.Forms.Label
 		Me.Pass = New System.Windows.Forms.TextBox
-		Me.LabeUSname = New System.Windows.Forms.Label
+		Me.LabelUSname = New System.Windows.Forms.Label
 		Me.USname = New System.Windows.Forms.TextBox
 		Me.Button終了 = New System.Windows.Forms.Button
 		Me.SuspendLayout()
@@ -79,14 +79,14 @@ Partial Class FormCONN
 		Me.DBname.TabIndex = 2
 		Me.DBname.Text = ""
 		'
-		'LabePCname
+		'LabelPCname
 		'
-		Me.LabePCname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-		Me.LabePCname.Location = New System.Drawing.Point(56, 40)
-		Me.LabePCname.Name = "LabePCname"
-		Me.LabePCname.Size = New System.Drawing.Size(368, 27)
-		Me.LabePCname.TabIndex = 7
-		Me.LabePCname.Text = "コンピューター名（SQLServerサーバー）："
+		Me.LabelPCname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+		Me.LabelPCname.Location = New System.Drawing.Point(56, 40)
+		Me.LabelPCname.Name = "LabelPCname"
+		Me.LabelPCname.Size = New System.Drawing.Size(368, 27)
+		Me.LabelPCname.TabIndex = 7
+		Me.LabelPCname.Text = "コンピューター名（SQLServerサーバー）："
 		'
 		'PCname
 		'
@@ -124,17 +124,17 @@ Partial Class FormCONN
 		Me.Pass.TabIndex = 4
 		Me.Pass.Text = ""
 		'
-		'LabeUSname
+		'LabelUSname
 		'
-		Me.LabeUSname.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+		Me.LabelUSname.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
 					Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.LabeUSname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-		Me.LabeUSname.Location = New System.Drawing.Point(56, 184)
-		Me.LabeUSname.Name = "LabeUSname"
-		Me.LabeUSname.Size = New System.Drawing.Size(368, 23)
-		Me.LabeUSname.TabIndex = 13
-		Me.LabeUSname.Text = "ユーザー名（SQLServer認証）："
+		Me.LabelUSname.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+		Me.LabelUSname.Location = New System.Drawing.Point(56, 184)
+		Me.LabelUSname.Name = "LabelUSname"
+		Me.LabelUSname.Size = New System.Drawing.Size(368, 23)
+		Me.LabelUSname.TabIndex = 13
+		Me.LabelUSname.Text = "ユーザー名（SQLServer認証）："
 		'
 		'USname
 		'
@@ -162,7 +162,7 @@ Partial Class FormCONN
 		'
 		Me.AutoScaleBaseSize = New System.Drawing.Size(7, 15)
 		Me.ClientSize = New System.Drawing.Size(664, 350)
-		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button終了, Me.LabelPass, Me.Pass, Me.LabeUSname, Me.USname, Me.Buttonキャンセル, Me.Button進む, Me.LabelDBname, Me.DBname, Me.LabePCname, Me.PCname})
+		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button終了, Me.LabelPass, Me.Pass, Me.LabelUSname, Me.USname, Me.Buttonキャンセル, Me.Button進む, Me.LabelDBname, Me.DBname, Me.LabelPCname, Me.PCname})
 		Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.Name = "FormCONN"
 		Me.Text = "接続情報"

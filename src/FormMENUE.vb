@@ -53,13 +53,13 @@ Partial Public Class FormMENUE
         End If
 
         rtn = 0
-        Dim temp1, temp2 As String
-        Dim temp3, temp4 As String
+        Dim sDataSourceString, sInitialCatalogString As String
+        Dim sUserIDString, sPasswordString As String
 
-        temp1 = wDataSourceString
-        temp2 = wInitialCatalogString
-        temp3 = wUserIDString
-        temp4 = wPasswordString
+        sDataSourceString = wDataSourceString
+        sInitialCatalogString = wInitialCatalogString
+        sUserIDString = wUserIDString
+        sPasswordString = wPasswordString
         ' Keeps asking for connection settings until an open succeeds, or until SetSconn returns
         ' nonzero and the user gives up.
         Do While chk = False And endchk = False
@@ -76,10 +76,10 @@ Partial Public Class FormMENUE
                 Else
                     ' A failed attempt restores the settings saved before the loop, so the next
                     ' prompt starts from them.
-                    wDataSourceString = temp1
-                    wInitialCatalogString = temp2
-                    wUserIDString = temp3
-                    wPasswordString = temp4
+                    wDataSourceString = sDataSourceString
+                    wInitialCatalogString = sInitialCatalogString
+                    wUserIDString = sUserIDString
+                    wPasswordString = sPasswordString
                 End If
             Else
                 ' The form cannot close itself while it is still being constructed. The first
@@ -644,7 +644,7 @@ Partial Public Class FormMENUE
         Dim myCommand As SqlCommand
         Dim skaisyadata As String
         Dim strcommand As String
-        Dim temp As Date
+        Dim kinyudate As Date
 
         If kaisyaNO = "" Then
             Return 0
@@ -654,7 +654,7 @@ Partial Public Class FormMENUE
         myConnection.ConnectionString = wConnectionString
         myConnection.Open()
 
-        temp = Now
+        kinyudate = Now
         ' Removes the padding from the number, so "007" becomes "7".
         Dim strno As String = CStr(CInt(kaisyaNO))
         strcommand = "UPDATE 事業情報 SET 記入年月日=@kinyu" _
@@ -668,7 +668,7 @@ Partial Public Class FormMENUE
             myCommand.CommandType = CommandType.Text
             myCommand.CommandText = strcommand
             ' CStr formats the current time using the current culture.
-            myCommand.Parameters.AddWithValue("@kinyu", CStr(temp))
+            myCommand.Parameters.AddWithValue("@kinyu", CStr(kinyudate))
             myCommand.Parameters.AddWithValue("@no", strno)
             myCommand.ExecuteNonQuery()
         Catch skaisyadata_error As Exception
