@@ -231,7 +231,7 @@ Public Class Class事業
     ''' </summary>
     ReadOnly Property insert() As Integer
         Get
-            Dim rct As Long
+            Dim clmct As Long
             Dim clm As Integer
             Dim row As Integer
             ' From here on adpt is an adapter made here, not the one given to setadpt.
@@ -244,7 +244,7 @@ Public Class Class事業
                 ' The XML must contain a table named wtname, or the lookup below throws and -1 is
                 ' returned.
                 wds.ReadXml(xmlname)
-                rct = wds.Tables(wtname).Columns.Count()
+                clmct = wds.Tables(wtname).Columns.Count()
                 Dim rows As Long = wds.Tables(wtname).Rows.Count()
                 Dim wvalues As String
                 Dim winitems As String
@@ -256,7 +256,7 @@ Public Class Class事業
                     wvalues = ""
                     ' Cleared on every row because the same command object is reused.
                     adpt.InsertCommand.Parameters.Clear()
-                    For clm = 0 To rct - 1
+                    For clm = 0 To clmct - 1
 
                         winitems = winitems & Trim(wds.Tables(wtname).Columns(clm).ColumnName())
 
@@ -269,7 +269,7 @@ Public Class Class事業
                         adpt.InsertCommand.Parameters.AddWithValue("@p" & clm, Trim(wds.Tables(wtname).Rows(row).Item(clm).ToString()))
 
 
-                        If clm < rct - 1 Then
+                        If clm < clmct - 1 Then
                             winitems = winitems & ","
                             wvalues = wvalues & ","
 

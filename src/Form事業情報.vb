@@ -79,7 +79,7 @@ Public Class Form事業情報
             If Wkaisya会社名が = Cmitouroku Then
                 ' The placeholder entry always starts a blank buffer with NO 100, the same value
                 ' JgetWkaisyaNO gives for an empty table.
-                If JInitBufW(100) = 0 Then
+                If JInitBufW(CstartWkaisyaNO) = 0 Then
                     kaisyaNO = Format(WkaisyaNO, "000")
                     kaisyaname = Wkaisya会社名
                     If JinitDBS(kaisyaNO, jdssiwake, Jadptsiwake) = 0 Then
@@ -256,10 +256,10 @@ Public Class Form事業情報
                 Next
                 JgetWkaisyaNO = JgetWkaisyaNO + 1
             Else
-                JgetWkaisyaNO = 100
+                JgetWkaisyaNO = CstartWkaisyaNO
             End If
         Catch ex As Exception
-            JgetWkaisyaNO = 100
+            JgetWkaisyaNO = CstartWkaisyaNO
         Finally
             dt = Nothing
         End Try
@@ -524,61 +524,61 @@ Public Class Form事業情報
     Private Sub 会社名_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 会社名.TextChanged
         ' vbWide stores the name in full-width form, so an entry typed in half-width characters is
         ' compared in full-width form against the names listed in 事業情報.
-        Wkaisya会社名 = StrConv(Trim(会社名.Text.ToString), vbWide)
+        Wkaisya会社名 = StrConv(Trim(会社名.Text), vbWide)
     End Sub
     Private Sub 会社フリガナ_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 会社フリガナ.TextChanged
-        Wkaisya会社フリガナ = StrConv(Trim(会社フリガナ.Text.ToString), vbWide)
+        Wkaisya会社フリガナ = StrConv(Trim(会社フリガナ.Text), vbWide)
     End Sub
     Private Sub 創業年度_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 創業年度.TextChanged
         Try
             ' A year outside 1 to the year of dt, or text that is not a number, is replaced by the
             ' year of dt. Setting Text raises this handler again, and the new value passes the
             ' check.
-            If CInt(創業年度.Text.ToString) > 0 And CInt(創業年度.Text.ToString) <= Year(dt) Then
+            If CInt(創業年度.Text) > 0 And CInt(創業年度.Text) <= Year(dt) Then
             Else
                 創業年度.Text = CStr(Year(dt))
             End If
         Catch ex As Exception
             創業年度.Text = CStr(Year(dt))
         End Try
-        Wkaisya創業年度 = CInt(創業年度.Text.ToString)
+        Wkaisya創業年度 = CInt(創業年度.Text)
     End Sub
     Private Sub 創立年月日_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 創立年月日.TextChanged
         Try
             ' A date later than dt, or text that cannot be read as a date, is replaced by dt.
-            If CDate(創立年月日.Text.ToString) <= dt Then
+            If CDate(創立年月日.Text) <= dt Then
             Else
                 創立年月日.Text = CStr(dt)
             End If
         Catch ex As Exception
             創立年月日.Text = CStr(dt)
         End Try
-        Wkaisya創立年月日 = CDate(創立年月日.Text.ToString)
+        Wkaisya創立年月日 = CDate(創立年月日.Text)
     End Sub
     Private Sub 決算月_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 決算月.TextChanged
         Try
             ' Anything other than 1 to 12 becomes 12.
-            If CInt(決算月.Text.ToString) >= 1 And CInt(決算月.Text.ToString) <= 12 Then
+            If CInt(決算月.Text) >= 1 And CInt(決算月.Text) <= 12 Then
             Else
-                決算月.Text = CStr(12)
+                決算月.Text = "12"
             End If
         Catch ex As Exception
-            決算月.Text = CStr(12)
+            決算月.Text = "12"
         End Try
-        Wkaisya決算月 = CInt(決算月.Text.ToString)
+        Wkaisya決算月 = CInt(決算月.Text)
     End Sub
     Private Sub 現資本金_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 現資本金.TextChanged
         Try
             ' Negative or non-integer text becomes 0. So does a value above 2,147,483,647, because
             ' CInt overflows.
-            If CInt(現資本金.Text.ToString) >= 0 Then
+            If CInt(現資本金.Text) >= 0 Then
             Else
-                現資本金.Text = CStr(0)
+                現資本金.Text = "0"
             End If
         Catch ex As Exception
-            現資本金.Text = CStr(0)
+            現資本金.Text = "0"
         End Try
-        Wkaisya資本金 = CInt(現資本金.Text.ToString)
+        Wkaisya資本金 = CInt(現資本金.Text)
     End Sub
     ''' <summary>
     ''' Mod 1000 keeps the NO within three digits for Format "000", so 1005 becomes 5 and then
@@ -587,7 +587,7 @@ Public Class Form事業情報
     ''' </summary>
     Public Function JInitBufW(ByVal argkaisyaNO As Integer) As Integer
         Try
-            WkaisyaNO = argkaisyaNO Mod 1000
+            WkaisyaNO = argkaisyaNO Mod CmaxWkaisyaNO
             Wkaisya会社名 = ""
             Wkaisya会社フリガナ = ""
             Wkaisya郵便番号 = ""
@@ -602,7 +602,7 @@ Public Class Form事業情報
             Wkaisya連絡先電話 = ""
             WkaisyaMAIL = ""
             WkaisyaHP = ""
-            Wkaisya創業年度 = CInt(Year(dt))
+            Wkaisya創業年度 = Year(dt)
             Wkaisya創立年月日 = CDate(CStr(dt))
             Wkaisya決算月 = 12
             Wkaisya資本金 = 0
@@ -738,7 +738,7 @@ Public Class Form事業情報
     Private Sub 郵便番号1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 郵便番号1.TextChanged
         ' vbNarrow turns full-width digits into half-width before the numeric check. "０１２" becomes
         ' "012", then 12, then "012" again.
-        Dim str As String = StrConv(郵便番号1.Text.ToString, vbNarrow)
+        Dim str As String = StrConv(郵便番号1.Text, vbNarrow)
         Try
             If ClassNUMCHK.IsNumeric(str) Then
                 Wkaisya郵便番号1 = Format(CInt(str), "000")
@@ -754,7 +754,7 @@ Public Class Form事業情報
     End Sub
 
     Private Sub 郵便番号2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 郵便番号2.TextChanged
-        Dim str As String = StrConv(郵便番号2.Text.ToString, vbNarrow)
+        Dim str As String = StrConv(郵便番号2.Text, vbNarrow)
         Try
             If ClassNUMCHK.IsNumeric(str) Then
                 Wkaisya郵便番号2 = Format(CInt(str), "0000")
@@ -770,38 +770,38 @@ Public Class Form事業情報
     End Sub
 
     Private Sub 都道府県_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 都道府県.TextChanged
-        Wkaisya都道府県 = Trim(都道府県.Text.ToString)
+        Wkaisya都道府県 = Trim(都道府県.Text)
     End Sub
 
     Private Sub 市区郡_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 市区郡.TextChanged
-        Wkaisya市区郡 = Trim(市区郡.Text.ToString)
+        Wkaisya市区郡 = Trim(市区郡.Text)
     End Sub
 
     Private Sub 町村番地_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 町村番地.TextChanged
-        Wkaisya町村番地 = StrConv(Trim(町村番地.Text.ToString), vbWide)
+        Wkaisya町村番地 = StrConv(Trim(町村番地.Text), vbWide)
     End Sub
 
     Private Sub 建物名_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 建物名.TextChanged
-        Wkaisya建物名 = StrConv(Trim(建物名.Text.ToString), vbWide)
+        Wkaisya建物名 = StrConv(Trim(建物名.Text), vbWide)
     End Sub
     Private Sub 電話_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 電話.TextChanged
-        Wkaisya電話 = StrConv(Trim(電話.Text.ToString), vbNarrow)
+        Wkaisya電話 = StrConv(Trim(電話.Text), vbNarrow)
     End Sub
 
     Private Sub FAX_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FAX.TextChanged
-        WkaisyaFAX = StrConv(Trim(FAX.Text.ToString), vbNarrow)
+        WkaisyaFAX = StrConv(Trim(FAX.Text), vbNarrow)
     End Sub
 
     Private Sub 連絡先電話_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 連絡先電話.TextChanged
-        Wkaisya連絡先電話 = StrConv(Trim(連絡先電話.Text.ToString), vbNarrow)
+        Wkaisya連絡先電話 = StrConv(Trim(連絡先電話.Text), vbNarrow)
     End Sub
 
     Private Sub HP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HP.TextChanged
-        WkaisyaHP = StrConv(Trim(HP.Text.ToString), vbNarrow)
+        WkaisyaHP = StrConv(Trim(HP.Text), vbNarrow)
     End Sub
 
     Private Sub MAIL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MAIL.TextChanged
-        WkaisyaMAIL = StrConv(Trim(MAIL.Text.ToString), vbNarrow)
+        WkaisyaMAIL = StrConv(Trim(MAIL.Text), vbNarrow)
     End Sub
 
     ''' <summary>
@@ -929,19 +929,19 @@ Public Class Form事業情報
 
     End Function
     Private Sub 備考_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 備考.TextChanged
-        Wkaisya備考 = Trim(備考.Text.ToString)
+        Wkaisya備考 = Trim(備考.Text)
     End Sub
 
     Private Sub 代表者名_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 代表者名.TextChanged
-        Wkaisya代表者名 = StrConv(Trim(代表者名.Text.ToString), vbWide)
+        Wkaisya代表者名 = StrConv(Trim(代表者名.Text), vbWide)
     End Sub
 
     Private Sub 営業分野_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 営業分野.TextChanged
-        Wkaisya営業分野 = Trim(営業分野.Text.ToString)
+        Wkaisya営業分野 = Trim(営業分野.Text)
     End Sub
 
     Private Sub 代表者フリガナ_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 代表者フリガナ.TextChanged
-        Wkaisya代表者フリガナ = StrConv(Trim(代表者フリガナ.Text.ToString), vbWide)
+        Wkaisya代表者フリガナ = StrConv(Trim(代表者フリガナ.Text), vbWide)
     End Sub
 
     Private Sub CheckBox新規作成_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox新規作成.Click

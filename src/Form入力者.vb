@@ -25,7 +25,7 @@ Partial Public Class Form入力者
     Private Sub 入力者_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 入力者.Validated
         ' "7" becomes "007"; empty or non-numeric text clears the code.
         Try
-            入力者コード = Format(CInt(入力者.Text.ToString), "000")
+            入力者コード = Format(CInt(入力者.Text), "000")
         Catch ex As Exception
             入力者コード = ""
         End Try
