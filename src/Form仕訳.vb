@@ -216,7 +216,7 @@ Public Class Form仕訳
                 .Left = Int(wintj / 3) * 480 + 370
                 .ImeMode = System.Windows.Forms.ImeMode.Off
                 .TextAlign = HorizontalAlignment.Right
-                .Text = CStr(0)
+                .Text = "0"
                 .Tag = wintj
             End With
             AddHandler kID(wintj).TextChanged, AddressOf textboxkid_textchanged
@@ -393,9 +393,9 @@ Public Class Form仕訳
             Case "新規入力"
                 Wrecs伝票NO = CInt(SgetNO())
                 Wrecs日付 = dt
-                Wrecs仕訳ID = SgetID(Wrecs日付, "0")
+                Wrecs仕訳ID = SgetID(Wrecs日付, dailyflg)
                 Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                wDataSet = SgetDS11("仕訳ID", wds, "0")
+                wDataSet = SgetDS11("仕訳ID", wds, dailyflg)
                 Wrecs社員ID = 入力者コード
                 Wrecs社員名 = 入力者名
                 Wrecs所属ID = ""
@@ -417,7 +417,7 @@ Public Class Form仕訳
                 Wrecs日付 = dt
                 Wrecs仕訳ID = ""  '一度伝票検索するのでクリアー
                 Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                wDataSet = SgetDS11("仕訳ID", wds, "0")
+                wDataSet = SgetDS11("仕訳ID", wds, dailyflg)
                 Wrecs社員ID = 入力者コード
                 Wrecs社員名 = 入力者名
                 Wrecs所属ID = ""
@@ -437,9 +437,9 @@ Public Class Form仕訳
             Case "決算入力"
                 Wrecs伝票NO = CInt(SgetNO())
                 Wrecs日付 = dateend
-                Wrecs仕訳ID = SgetID(dateend, "3")
+                Wrecs仕訳ID = SgetID(dateend, kessanflg)
                 Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                wDataSet = SgetDS11("仕訳ID", wds, "3")
+                wDataSet = SgetDS11("仕訳ID", wds, kessanflg)
                 Wrecs社員ID = 入力者コード
                 Wrecs社員名 = 入力者名
                 Wrecs所属ID = ""
@@ -462,7 +462,7 @@ Public Class Form仕訳
                 Wrecs日付 = dateend
                 Wrecs仕訳ID = "" '一度伝票検索するのでクリアー
                 Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                wDataSet = SgetDS11("仕訳ID", wds, "3")
+                wDataSet = SgetDS11("仕訳ID", wds, kessanflg)
                 Wrecs社員ID = 入力者コード
                 Wrecs社員名 = 入力者名
                 ' The change variant also presets 所属ID "A0". Unlike the other modes, it does not
@@ -616,10 +616,9 @@ Public Class Form仕訳
         Fconnection.ConnectionString = wConnectionString
         Fconnection.Open()
         Dim strSQL As String
-        Dim wID2 As String = Trim(parID) & "2"
-        ' wID3 carries the "1" suffix and wID2 the "2" suffix. Suffixes go onto the trimmed ID,
-        ' while the WHERE on @id uses parID as passed.
-        Dim wID3 As String = Trim(parID) & "1"
+        Dim wID2 As String = Trim(parID) & pre2flg
+        ' Suffixes go onto the trimmed ID, while the WHERE on @id uses parID as passed.
+        Dim wID1 As String = Trim(parID) & pre1flg
         'wID2とぶつかる古い仕訳データは削除を行う
         strSQL = "DELETE FROM 入力用仕訳伝票" & argNO & " WHERE 仕訳ID=@id2 "
         Dim Fcommand As SqlClient.SqlCommand
@@ -641,7 +640,7 @@ Public Class Form仕訳
             Fcommand.CommandType = CommandType.Text
             Fcommand.CommandText = strSQL
             SAddParam(Fcommand, "@id2", wID2)
-            SAddParam(Fcommand, "@id1", wID3)
+            SAddParam(Fcommand, "@id1", wID1)
             Fcommand.ExecuteNonQuery()
         Catch ex As Exception
         End Try
@@ -651,7 +650,7 @@ Public Class Form仕訳
             Fcommand.Connection = Fconnection
             Fcommand.CommandType = CommandType.Text
             Fcommand.CommandText = strSQL
-            SAddParam(Fcommand, "@id1", wID3)
+            SAddParam(Fcommand, "@id1", wID1)
             SAddParam(Fcommand, "@id", parID)
             Fcommand.ExecuteNonQuery()
         Catch ex As Exception
@@ -688,7 +687,7 @@ Public Class Form仕訳
             ' told that nothing was changed.
             Fcommand = New SqlClient.SqlCommand("UPDATE 入力用仕訳伝票" & argNO & " SET 仕訳ID=@id WHERE 仕訳ID=@id1 ", Fconnection)
             SAddParam(Fcommand, "@id", parID)
-            SAddParam(Fcommand, "@id1", wID3)
+            SAddParam(Fcommand, "@id1", wID1)
             Fcommand.ExecuteNonQuery()
             Fconnection.Close()
             Return -1
@@ -745,14 +744,14 @@ Public Class Form仕訳
         Fconnection.ConnectionString = wConnectionString
         Fconnection.Open()
         Dim strSQL As String
-        Dim wID4 As String = Trim(parID) & "9"
+        Dim wID9 As String = Trim(parID) & deleteflg
         strSQL = "DELETE FROM 入力用仕訳伝票" & argNO & " WHERE 仕訳ID=@id9 "
         Try
             Fcommand = New SqlClient.SqlCommand(strSQL)
             Fcommand.Connection = Fconnection
             Fcommand.CommandType = CommandType.Text
             Fcommand.CommandText = strSQL
-            SAddParam(Fcommand, "@id9", wID4)
+            SAddParam(Fcommand, "@id9", wID9)
             Fcommand.ExecuteNonQuery()
         Catch ex As Exception
         End Try
@@ -763,7 +762,7 @@ Public Class Form仕訳
             Fcommand.Connection = Fconnection
             Fcommand.CommandType = CommandType.Text
             Fcommand.CommandText = strSQL
-            SAddParam(Fcommand, "@id9", wID4)
+            SAddParam(Fcommand, "@id9", wID9)
             SAddParam(Fcommand, "@id", parID)
             Fcommand.ExecuteNonQuery()
         Catch ex As Exception
@@ -820,7 +819,7 @@ Public Class Form仕訳
             ' Pads numeric input to three digits, e.g. "7" becomes "007". Empty or non-numeric
             ' text, including a cleared box, shows the message and sets the ID to Nothing, which
             ' 登録 treats as missing.
-            Wrecs社員ID = Format(CInt(社員ID.Text.ToString), "000")
+            Wrecs社員ID = Format(CInt(社員ID.Text), "000")
             Wrecs社員名 = Function社員名(Wrecs社員ID, kaisyaNO, Jdssyain)
             社員名.Text = Wrecs社員名
         Catch ex As Exception
@@ -836,15 +835,15 @@ Public Class Form仕訳
             ' An invalid date clears Wrecs日付 and 仕訳ID, so 登録 refuses to save. In the entry modes,
             ' a new ID and that day's list are built for the typed date. In the change modes, the
             ' ID stays empty until a voucher is picked.
-            If IsDate(日付.Text.ToString) Then
-                Wrecs日付 = CType(日付.Text.ToString, DateTime)
+            If IsDate(日付.Text) Then
+                Wrecs日付 = CType(日付.Text, DateTime)
                 Select Case 処理フラグ
                     Case "新規入力"
-                        Wrecs仕訳ID = SgetID(Wrecs日付, "0")
+                        Wrecs仕訳ID = SgetID(Wrecs日付, dailyflg)
 
                         仕訳ID.Text = Wrecs仕訳ID
                         Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                        wDataSet = SgetDS11("仕訳ID", wds, "0")
+                        wDataSet = SgetDS11("仕訳ID", wds, dailyflg)
                         If wDataSet Is Nothing Then
                             DataGrid選択仕訳伝票.SetDataBinding(Nothing, Nothing)
                         Else
@@ -858,10 +857,10 @@ Public Class Form仕訳
                         If Microsoft.VisualBasic.Left(Wrecs仕訳ID, 8) = Format(Wrecs日付, "yyyyMMdd") Then
                             Exit Sub
                         End If
-                        Wrecs仕訳ID = SgetID(Wrecs日付, "3")
+                        Wrecs仕訳ID = SgetID(Wrecs日付, kessanflg)
                         仕訳ID.Text = Wrecs仕訳ID
                         Dim wds As String = Format(Wrecs日付, "yyyyMMdd")
-                        wDataSet = SgetDS11("仕訳ID", wds, "3")
+                        wDataSet = SgetDS11("仕訳ID", wds, kessanflg)
                         If wDataSet Is Nothing Then
                             DataGrid選択仕訳伝票.SetDataBinding(Nothing, Nothing)
                         Else
@@ -892,15 +891,15 @@ Public Class Form仕訳
     Private Sub textboxkin_textchanged(ByVal sender As Object, ByVal e As System.EventArgs)
         '金額テキストボックス　文字定常時処理
         Try
-            Dim but As TextBox = CType(sender, TextBox)
-            sidx = CInt(but.Tag)
+            Dim wtxt As TextBox = CType(sender, TextBox)
+            sidx = CInt(wtxt.Tag)
             ' Blank text counts as 0. Text that CInt cannot convert, or that exceeds the Integer
             ' range, also becomes 0 through the Catch. CInt rounds fractions, e.g. "12.5" becomes
             ' 12.
-            If IsDBNull(kingaku(sidx).Text.ToString) Or Trim(kingaku(sidx).Text.ToString) = "" Then
+            If IsDBNull(kingaku(sidx).Text) Or Trim(kingaku(sidx).Text) = "" Then
                 Wrecs金額(sidx) = 0
             Else
-                Wrecs金額(sidx) = CInt(kingaku(sidx).Text.ToString)
+                Wrecs金額(sidx) = CInt(kingaku(sidx).Text)
             End If
         Catch ex As Exception
             Wrecs金額(sidx) = 0
@@ -920,9 +919,9 @@ Public Class Form仕訳
     Private Sub textboxkid_textchanged(ByVal sender As Object, ByVal e As System.EventArgs)
         '科目コードテキストボックス文字変更時処理
         Try
-            Dim but As TextBox = CType(sender, TextBox)
-            sidx = CInt(but.Tag)
-            Wrecs科目ID(sidx) = Trim(kID(sidx).Text.ToString)
+            Dim wtxt As TextBox = CType(sender, TextBox)
+            sidx = CInt(wtxt.Tag)
+            Wrecs科目ID(sidx) = Trim(kID(sidx).Text)
         Catch ex As Exception
             Wrecs科目ID(sidx) = ""
         End Try
@@ -931,9 +930,9 @@ Public Class Form仕訳
     Private Sub textboxkpid_textchanged(ByVal sender As Object, ByVal e As System.EventArgs)
         '科目コードテキストボックス文字変更時処理
         Try
-            Dim but As TextBox = CType(sender, TextBox)
-            sidx = CInt(but.Tag)
-            Wrecs補助科目ID(sidx) = Trim(kpID(sidx).Text.ToString)
+            Dim wtxt As TextBox = CType(sender, TextBox)
+            sidx = CInt(wtxt.Tag)
+            Wrecs補助科目ID(sidx) = Trim(kpID(sidx).Text)
         Catch ex As Exception
             Wrecs補助科目ID(sidx) = ""
         End Try
@@ -1072,9 +1071,9 @@ Public Class Form仕訳
         ' and is shown again.
         Select Case 処理フラグ
             Case "変更"
-                wDataSet = SgetDS11("社員ID", Wrecs社員ID, "0")
+                wDataSet = SgetDS11("社員ID", Wrecs社員ID, dailyflg)
             Case "決算変更"
-                wDataSet = SgetDS11("社員ID", Wrecs社員ID, "3")
+                wDataSet = SgetDS11("社員ID", Wrecs社員ID, kessanflg)
         End Select
         If wDataSet Is Nothing Then
             Fcount = 0
@@ -1279,7 +1278,7 @@ Public Class Form仕訳
     Private Sub 備考_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 備考.TextChanged
         '備考変更時の処理    
         Try
-            Wrecs備考 = Trim(備考.Text.ToString)
+            Wrecs備考 = Trim(備考.Text)
         Catch ex As Exception
             備考.Text = ""
         End Try
@@ -1290,9 +1289,9 @@ Public Class Form仕訳
         Dim Fcount As Integer
         Select Case 処理フラグ
             Case "変更"
-                wDataSet = SgetDS11("所属ID", Wrecs所属ID, "0")
+                wDataSet = SgetDS11("所属ID", Wrecs所属ID, dailyflg)
             Case "決算変更"
-                wDataSet = SgetDS11("所属ID", Wrecs所属ID, "3")
+                wDataSet = SgetDS11("所属ID", Wrecs所属ID, kessanflg)
         End Select
         If wDataSet Is Nothing Then
             Fcount = 0
@@ -1311,9 +1310,9 @@ Public Class Form仕訳
         Dim Fcount As Integer
         Select Case 処理フラグ
             Case "変更"
-                wDataSet = SgetDS11("業務ID", Wrecs業務ID, "0")
+                wDataSet = SgetDS11("業務ID", Wrecs業務ID, dailyflg)
             Case "決算変更"
-                wDataSet = SgetDS11("業務ID", Wrecs業務ID, "3")
+                wDataSet = SgetDS11("業務ID", Wrecs業務ID, kessanflg)
         End Select
         If wDataSet Is Nothing Then
             Fcount = 0
@@ -1331,12 +1330,11 @@ Public Class Form仕訳
     Private Sub ButtonRecordID検索_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRecordID検索.Click
         'RecordID検索
         Dim Fcount As Integer
-        Dim wRecordID As String = WrecsRecordID.ToString
         Select Case 処理フラグ
             Case "変更"
-                wDataSet = SgetDS11("RecordID", wRecordID, "0")
+                wDataSet = SgetDS11("RecordID", WrecsRecordID, dailyflg)
             Case "決算変更"
-                wDataSet = SgetDS11("RecordID", wRecordID, "3")
+                wDataSet = SgetDS11("RecordID", WrecsRecordID, kessanflg)
         End Select
         If wDataSet Is Nothing Then
             Fcount = 0
@@ -1388,22 +1386,22 @@ Public Class Form仕訳
     Private Sub Button仕訳日検索_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button仕訳日検索.Click
         '日付検索処理
         Dim wds As String
-        If IsDate(日付.Text.ToString) Then
-            Wrecs日付 = CType(日付.Text.ToString, DateTime)
+        If IsDate(日付.Text) Then
+            Wrecs日付 = CType(日付.Text, DateTime)
             wds = Format(Wrecs日付, "yyyyMMdd")
             Select Case 処理フラグ
                 Case "新規入力"
-                    Wrecs仕訳ID = SgetID(Wrecs日付, "0")
-                    wDataSet = SgetDS11("仕訳ID", wds, "0")
+                    Wrecs仕訳ID = SgetID(Wrecs日付, dailyflg)
+                    wDataSet = SgetDS11("仕訳ID", wds, dailyflg)
                 Case "変更"
                     Wrecs仕訳ID = ""
-                    wDataSet = SgetDS11("仕訳ID", wds, "0")
+                    wDataSet = SgetDS11("仕訳ID", wds, dailyflg)
                 Case "決算入力"
-                    Wrecs仕訳ID = SgetID(Wrecs日付, "3")
-                    wDataSet = SgetDS11("仕訳ID", wds, "3")
+                    Wrecs仕訳ID = SgetID(Wrecs日付, kessanflg)
+                    wDataSet = SgetDS11("仕訳ID", wds, kessanflg)
                 Case "決算変更"
                     Wrecs仕訳ID = ""
-                    wDataSet = SgetDS11("仕訳ID", wds, "3")
+                    wDataSet = SgetDS11("仕訳ID", wds, kessanflg)
                 Case Else
                     Wrecs仕訳ID = ""
             End Select
