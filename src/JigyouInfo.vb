@@ -146,7 +146,7 @@ Namespace siwake
                     If rret = 0 Then
                         ' The insert result is not checked, so a failed load still returns 0. The
                         ' table then exists but may be empty or partly filled.
-                        rret = Sadptinsert(argkaisyaNO, CDir & "XML\denpyo.xml")       ' データ 作成
+                        rret = Sadptinsert(argkaisyaNO, CDir & denpyoini)       ' データ 作成
                     Else
                         SconnClose()
                         JinitDBS = -1
@@ -212,7 +212,7 @@ Namespace siwake
                         ' テーブル作成成功
 
                         argcls.insertitems = "氏名"
-                        argcls.insertxml = CDir & "XML\syain.xml"
+                        argcls.insertxml = CDir & syainini
                         argcls.setwtname = "社員表"
                         argcls.settname = "社員表" & argkaisyaNO
                         argcls.tblitems = "ID decimal PRIMARY KEY identity(1, 1),氏名 varchar(50)"
@@ -285,7 +285,7 @@ Namespace siwake
                         ' テーブル作成成功
 
                         argcls.insertitems = "業務ID,業務名,業務内容"
-                        argcls.insertxml = CDir & "XML\gyomu.xml"
+                        argcls.insertxml = CDir & gyomuini
                         argcls.setwtname = "業務表"
                         argcls.settname = "業務表" & argkaisyaNO
                         argcls.tblitems = "業務ID char(2) PRIMARY KEY,業務名 varchar(50),業務内容 varchar(50)"
@@ -357,7 +357,7 @@ Namespace siwake
                         ' テーブル作成成功
 
                         argcls.insertitems = "所属ID,所属名,始動日,終了日,内容"
-                        argcls.insertxml = CDir & "XML\syozoku.xml"
+                        argcls.insertxml = CDir & syozokuini
                         argcls.setwtname = "所属表"
                         argcls.settname = "所属表" & argkaisyaNO
                         argcls.tblitems = "所属ID char(2) PRIMARY KEY,所属名 varchar(50),始動日 datetime,終了日 datetime,内容 varchar(50)"

@@ -129,7 +129,7 @@ Module Module仕訳
                     StrColumn += "[" & Replace(Sdswk.Tables("仕訳伝票").Columns.Item(cntc).ColumnName, "]", "]]") & "]"
                     StrValue += "@p" & cntc
                     ' A field missing from the row stays NULL; empty text would not convert to a number.
-                    Scmd.Parameters.Add(New SqlClient.SqlParameter("@p" & cntc, If(IsDBNull(Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc)), CObj(DBNull.Value), CStr("" & Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc)))))
+                    Scmd.Parameters.Add(New SqlClient.SqlParameter("@p" & cntc, If(IsDBNull(Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc)), CObj(DBNull.Value), "" & Sdswk.Tables("仕訳伝票").Rows(cntr).Item(cntc))))
                     If cntc < scol - 1 Then
                         StrColumn += ","
                         StrValue += ","
@@ -178,7 +178,7 @@ Module Module仕訳
         Sselect = "DROP TABLE 入力用仕訳伝票"
         Try
             Spadpt.SelectCommand.CommandText = Sselect
-            Sds.WriteXml(CDir + "XML\denpyo.xml")
+            Sds.WriteXml(CDir + denpyoini)
             Spadpt.Fill(Sds)
         Catch ex As Exception
             Return (-1)
@@ -240,10 +240,10 @@ Module Module仕訳
             If scnt > 0 Then
                 Dim LastID As String = Sds.Tables("仕訳伝票").Rows(0)("仕訳ID").ToString() '最初の行のデータを取得
                 ' After 99 the value formats as 100 and the ID becomes one character longer.
-                Dim LastIDNumber As Integer = CInt(Mid(LastID, 9, 2)) + 1
+                Dim NextIDNumber As Integer = CInt(Mid(LastID, 9, 2)) + 1
                 ' The ID is 11 characters long only when getflg is a single character. SgetDS11,
                 ' SgetDS12 and the ledger views select rows by that length.
-                Sid = sdatestr & Format(LastIDNumber, "00") & getflg
+                Sid = sdatestr & Format(NextIDNumber, "00") & getflg
             Else
                 Sid = sdatestr & "01" & getflg
             End If
@@ -266,8 +266,8 @@ Module Module仕訳
     Public Function SgetIDadd( _
                                         ByVal getID As String _
                                         ) As String
-        Dim LastIDNumber As Integer = CInt(Mid(getID, 9, 2)) + 1
-        Dim Sid As String = Left(getID, 8) & Format(LastIDNumber, "00") & Mid(getID, 11)
+        Dim NextIDNumber As Integer = CInt(Mid(getID, 9, 2)) + 1
+        Dim Sid As String = Left(getID, 8) & Format(NextIDNumber, "00") & Mid(getID, 11)
 
         Return Sid
     End Function
@@ -382,11 +382,11 @@ Module Module仕訳
     End Function
 
     ''' <summary>
-    ''' Creates a database through SQL-DMO on server parstr1, logging in as parstr3 with password
-    ''' parstr4. parstr2 names the database and its data and log files in DAT\ under CDir. Any error
+    ''' Creates a database through SQL-DMO on server argserver, logging in as arguser with password
+    ''' argpass. argdbname names the database and its data and log files in DAT\ under CDir. Any error
     ''' is swallowed, so callers cannot tell whether the database was created.
     ''' </summary>
-    Public Sub defineDB(ByVal parstr1 As String, ByVal parstr2 As String, ByVal parstr3 As String, ByVal parstr4 As String)
+    Public Sub defineDB(ByVal argserver As String, ByVal argdbname As String, ByVal arguser As String, ByVal argpass As String)
         'DBを作成する(Createope.vbで読み込む)
         Dim ex As Exception
 
@@ -396,21 +396,21 @@ Module Module仕訳
             Dim sqlDBfile As Object = CreateObject("SQLDMO.DBFile")
             Dim sqlLogFile As Object = CreateObject("SQLDMO.LogFile")
 
-            SqlSer.Connect(parstr1, parstr3, parstr4) 'DBに接続("localhost,"sa",""
+            SqlSer.Connect(argserver, arguser, argpass) 'DBに接続("localhost,"sa",""
 
             'Create new Database through SQL-DMO
-            sqlDBfile.Name = parstr2 & "_dat" 'parameter2=DBname "ABC_dat"
-            sqlDBfile.PhysicalName = CDir + "DAT\" & parstr2 & "_dat.mdf"
+            sqlDBfile.Name = argdbname & "_dat" 'parameter2=DBname "ABC_dat"
+            sqlDBfile.PhysicalName = CDir + CDirDAT & argdbname & "_dat.mdf"
             sqlDBfile.PrimaryFile = True
             sqlDBfile.FileGrowthType = 0
             sqlDBfile.FileGrowth = 1
             sqlDB.FileGroups("PRIMARY").DBFiles.Add(sqlDBfile)
 
-            sqlLogFile.Name = parstr2 & "_log"
-            sqlLogFile.PhysicalName = CDir + "DAT\" & parstr2 & "_log.ldf"
+            sqlLogFile.Name = argdbname & "_log"
+            sqlLogFile.PhysicalName = CDir + CDirDAT & argdbname & "_log.ldf"
             sqlDB.TransactionLog.LogFiles.Add(sqlLogFile)
 
-            sqlDB.Name = parstr2
+            sqlDB.Name = argdbname
             ' Adding to Databases is the step that creates the database, so its files and name
             ' must be set before this line.
             SqlSer.Databases.Add(sqlDB)
@@ -440,7 +440,7 @@ Module Module仕訳
 
         Try
             Sstr = "osql -U sa -P "
-            Sstr += QuoteArg(wInitialCatalogPassword())
+            Sstr += QuoteArg(wPasswordString)
             ' QuoteName brackets the name and QuoteArg quotes the whole -Q text, each escaping its
             ' own closing character.
             Sstr += " -Q" & QuoteArg("CREATE DATABASE " & QuoteName(wInitialCatalogString) & " ") & " "
@@ -459,10 +459,6 @@ Module Module仕訳
         End Try
 
         Return (0)
-    End Function
-
-    Private Function wInitialCatalogPassword() As String
-        Return wPasswordString
     End Function
 
     ''' <summary>
@@ -981,7 +977,7 @@ Module Module仕訳
             ' takes the next sequence through SgetIDadd: if the first ID holds 01 at positions 9
             ' and 10, the next accounts get 02, 03 and so on. Expense and income accounts also use
             ' up a number even though their rows are not kept.
-            Sid = SgetID((datestart), "6")
+            Sid = SgetID((datestart), kurikosiflg)
             '総勘定元帳が存在する場合
             If srow > 0 Then
                 idx = 0
@@ -1224,7 +1220,7 @@ Module Module仕訳
         Dim Sks As String 'Cstr(決算区分)
         Dim Skbn As String '科目区分（A,L,E,...)
         Dim Smei As String
-        Dim Skmo As String
+        Dim Skind As String
         Dim Sd0, Sc0, Sd1, Sc1, Sd2, Sc2, Sd3, Sc3 As Long
         Dim Sd4, Sc4 As Long
         Dim Sdbsum, Scrsum, Spdb, Spcr, Saeas, Saecp As Long
@@ -1250,10 +1246,10 @@ Module Module仕訳
                 ' 試算借方金額.
                 Sks = Mid(Trim(Sdv(idx)("仕訳ID").ToString()), 11, 1) '仕訳ID（決算区分）
                 Sid = Trim(Sdv(idx)("科目ID").ToString())
-                Skmo = Trim(Sdv(idx)("補助科目ID").ToString())
+                Skind = Trim(Sdv(idx)("補助科目ID").ToString())
                 Skbn = Trim(Sdv(idx)("科目区分").ToString())
                 Smei = Trim(Sdv(idx)("科目名").ToString())
-                If Sks = "3" Then
+                If Sks = kessanflg Then
                     Sd0 = 0 : Sc0 = 0
                     Sd1 = CInt(Sdv(idx)("借方金額").ToString())
                     Sc1 = CInt(Sdv(idx)("貸方金額").ToString())
@@ -1269,7 +1265,7 @@ Module Module仕訳
                     SRw = Sdt.NewRow
                     SRw("決算区分") = Sks
                     SRw("科目ID") = Sid
-                    SRw("補助科目ID") = Skmo
+                    SRw("補助科目ID") = Skind
                     SRw("科目区分") = Skbn
                     SRw("科目名") = Smei
                     SRw("試算借方金額") = Sd0
@@ -1286,10 +1282,10 @@ Module Module仕訳
                         '            決算区分（各1,2,3)を確定する
                         Sks = Mid(Trim(Sdv(idx)("仕訳ID").ToString()), 11, 1) '仕訳ID（決算区分）
                         Sid = Trim(Sdv(idx)("科目ID").ToString())
-                        Skmo = Trim(Sdv(idx)("補助科目ID").ToString())
+                        Skind = Trim(Sdv(idx)("補助科目ID").ToString())
                         Skbn = Trim(Sdv(idx)("科目区分").ToString())
                         Smei = Trim(Sdv(idx)("科目名").ToString())
-                        If Sks = "3" Then
+                        If Sks = kessanflg Then
                             Sd0 = 0 : Sc0 = 0
                             Sd1 = CInt(Sdv(idx)("借方金額").ToString())
                             Sc1 = CInt(Sdv(idx)("貸方金額").ToString())
@@ -1300,7 +1296,7 @@ Module Module仕訳
                         End If
                         Sd2 = 0 : Sc2 = 0 : Sd3 = 0 : Sc3 = 0
                         If Len(Sid) > 0 Then
-                            If Sid = SRw("科目ID") And Skmo = SRw("補助科目ID") Then
+                            If Sid = SRw("科目ID") And Skind = SRw("補助科目ID") Then
                                 '                            科目ID（key1)がおなじならば、加算更新する
                                 SRw("試算借方金額") = CInt(SRw("試算借方金額").ToString()) + Sd0
                                 SRw("試算貸方金額") = CInt(SRw("試算貸方金額").ToString()) + Sc0
@@ -1479,7 +1475,7 @@ Module Module仕訳
                                 SRw = Sdt.NewRow
                                 SRw("決算区分") = Sks
                                 SRw("科目ID") = Sid
-                                SRw("補助科目ID") = Skmo
+                                SRw("補助科目ID") = Skind
                                 SRw("科目区分") = Skbn
                                 SRw("科目名") = Smei
                                 SRw("試算借方金額") = Sd0
@@ -1666,7 +1662,7 @@ Module Module仕訳
                     ' total 1000. When the two sums are equal, the profit branch runs with zeros
                     ' and the row appears only on the worksheet.
                     If Sdbsum <= Scrsum Then
-                        SRw("決算区分") = "3"
+                        SRw("決算区分") = kessanflg
                         SRw("科目ID") = "910"
                         SRw("補助科目ID") = "31"
                         SRw("科目区分") = "P"
@@ -1680,7 +1676,7 @@ Module Module仕訳
                         SRw("貸借借方金額") = 0
                         SRw("貸借貸方金額") = Scrsum - Sdbsum
                     Else
-                        SRw("決算区分") = "3"
+                        SRw("決算区分") = kessanflg
                         SRw("科目ID") = "910"
                         SRw("補助科目ID") = "32"
                         SRw("科目区分") = "P"

@@ -60,7 +60,7 @@ Namespace siwake
             ' The XML must hold a table named 勘定科目表 with all seven columns. A missing file or
             ' table ends the load with -1, as a failing row does.
             Try
-                wDataSet.ReadXml(CDir & "XML\kamoku.xml")
+                wDataSet.ReadXml(CDir & kamokuini)
                 imax = wDataSet.Tables("勘定科目表").Rows.Count
                 ' Rows are inserted one by one with no transaction. A failing row stops the loop
                 ' with -1 and leaves the earlier rows in the table. Examples are a duplicate 科目ID
@@ -108,19 +108,17 @@ Namespace siwake
         ''' sides are trimmed because char columns come back space-padded. Returns "" when nothing
         ''' matches or the table is not loaded.
         ''' </summary>
-        Public Function Function科目名(ByRef pstr1 As String, ByRef pstr2 As String) As String
+        Public Function Function科目名(ByRef par科目ID As String, ByRef par補助科目ID As String) As String
 
             Dim imin As Integer
             Dim imax As Long
-            Dim res As Integer
 
             Try
                 imax = jdskamoku.Tables("勘定科目表").Rows.Count
                 For imin = 0 To imax - 1
-                    If Trim(jdskamoku.Tables("勘定科目表").Rows(imin).Item("科目ID").ToString) = Trim(pstr1) And _
-                       Trim(jdskamoku.Tables("勘定科目表").Rows(imin).Item("補助科目ID").ToString) = Trim(pstr2) Then
-                        res = imin
-                        Function科目名 = Trim(jdskamoku.Tables("勘定科目表").Rows(res).Item("科目名").ToString)
+                    If Trim(jdskamoku.Tables("勘定科目表").Rows(imin).Item("科目ID").ToString) = Trim(par科目ID) And _
+                       Trim(jdskamoku.Tables("勘定科目表").Rows(imin).Item("補助科目ID").ToString) = Trim(par補助科目ID) Then
+                        Function科目名 = Trim(jdskamoku.Tables("勘定科目表").Rows(imin).Item("科目名").ToString)
                         Exit Function
                     End If
                 Next
@@ -185,18 +183,18 @@ Namespace siwake
                 Function社員名 = ""
                 Exit Function
             End If
-            Dim itemp1 As Integer
+            Dim icode As Integer
             Dim flg1 As Short
             Dim imin As Short
 
             Try
                 ' parcode is converted to Integer, so a non-numeric code throws and yields "".
-                itemp1 = parcode
+                icode = parcode
                 flg1 = -1
                 ' The loop does not stop at a match, so the last matching row wins. imin is a
                 ' Short, so a table with more than 32767 rows overflows and yields "".
                 For imin = 0 To pards.Tables("社員表" & parkaisyaNO).Rows.Count - 1
-                    If itemp1 = pards.Tables("社員表" & parkaisyaNO).Rows(imin).Item("ID") Then
+                    If icode = pards.Tables("社員表" & parkaisyaNO).Rows(imin).Item("ID") Then
                         flg1 = imin
                     End If
                 Next
