@@ -26,7 +26,7 @@ Public Class Form仕訳整理
             End If
             i = i + 1
             ' The list stops at the first empty name or after 101 entries.
-            If (i > 100) Then Exit Do
+            If (i > T年度表row) Then Exit Do
         Loop
 
         i = 0
@@ -57,7 +57,7 @@ Public Class Form仕訳整理
             i = i + 1
             ' The end list holds up to 25 entries. Indexes 12 and above stand for months of the
             ' following year.
-            If (i > 24) Then Exit Do
+            If (i > T月別表row) Then Exit Do
         Loop
         ' A nonzero result from SactSou clears both grids without calling SactGoukei. The same
         ' refresh appears in each handler, so keep the copies in step.
@@ -161,7 +161,7 @@ Public Class Form仕訳整理
         afrm.Show()
     End Sub
 
-    Private Sub ListBox月から_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox月から.SelectedValueChanged
+    Private Sub ListBox月から_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox月から.SelectedValueChanged
         Dim iMonth1 As Integer
         Dim iMonth2 As Integer
         Dim iAddYear As Integer

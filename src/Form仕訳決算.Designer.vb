@@ -13,7 +13,7 @@ Partial Class Form仕訳決算
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents Buttond清算表 As System.Windows.Forms.Button
+    Friend WithEvents Button清算表 As System.Windows.Forms.Button
     Friend WithEvents DataGrid清算表 As System.Windows.Forms.DataGrid
     Friend WithEvents ListBox月まで As System.Windows.Forms.ListBox
     Friend WithEvents Button損益計算書 As System.Windows.Forms.Button
@@ -42,7 +42,7 @@ Partial Class Form仕訳決算
         Me.ListBox月から = New System.Windows.Forms.ListBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.ListBox年度 = New System.Windows.Forms.ListBox()
-        Me.Buttond清算表 = New System.Windows.Forms.Button()
+        Me.Button清算表 = New System.Windows.Forms.Button()
         CType(Me.DataGrid清算表, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -150,20 +150,20 @@ Partial Class Form仕訳決算
         Me.ListBox年度.Size = New System.Drawing.Size(104, 36)
         Me.ListBox年度.TabIndex = 11
         '
-        'Buttond清算表
+        'Button清算表
         '
-        Me.Buttond清算表.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Buttond清算表.Location = New System.Drawing.Point(450, 100)
-        Me.Buttond清算表.Name = "Buttond清算表"
-        Me.Buttond清算表.Size = New System.Drawing.Size(152, 80)
-        Me.Buttond清算表.TabIndex = 18
-        Me.Buttond清算表.Text = "清算表"
+        Me.Button清算表.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Button清算表.Location = New System.Drawing.Point(450, 100)
+        Me.Button清算表.Name = "Button清算表"
+        Me.Button清算表.Size = New System.Drawing.Size(152, 80)
+        Me.Button清算表.TabIndex = 18
+        Me.Button清算表.Text = "清算表"
         '
         'Form仕訳決算
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
         Me.ClientSize = New System.Drawing.Size(672, 554)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Buttond清算表, Me.期名, Me.Label月まで, Me.ListBox月まで, Me.Label月から, Me.ListBox月から, Me.Label1, Me.ListBox年度, Me.ButtonCLOSE, Me.Button貸借対照表, Me.Button損益計算書, Me.DataGrid清算表})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button清算表, Me.期名, Me.Label月まで, Me.ListBox月まで, Me.Label月から, Me.ListBox月から, Me.Label1, Me.ListBox年度, Me.ButtonCLOSE, Me.Button貸借対照表, Me.Button損益計算書, Me.DataGrid清算表})
         Me.Name = "Form仕訳決算"
         Me.Text = "仕訳決算"
         CType(Me.DataGrid清算表, System.ComponentModel.ISupportInitialize).EndInit()

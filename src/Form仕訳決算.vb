@@ -15,7 +15,7 @@ Public Class Form仕訳決算
 
         Dim I As Integer
 
-        For I = 0 To 100
+        For I = 0 To T年度表row
 
             ' An empty name ends the year table; at most 101 years are read.
             If T年度表(I, 0) = "" Then Exit For
@@ -39,7 +39,7 @@ Public Class Form仕訳決算
 
         ' Entries from index 12 on count as the year after datestart's year, so up to 25 end
         ' months can be listed.
-        For I = 0 To 24
+        For I = 0 To T月別表row
 
             If T月別表(I, 1) = "" Then Exit For
 
@@ -91,7 +91,7 @@ Public Class Form仕訳決算
 
     End Sub
 
-    Private Sub Buttond清算表_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttond清算表.Click
+    Private Sub Button清算表_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button清算表.Click
         Dim f As New siwake.Form清算表()
         f.Show()
     End Sub
@@ -141,7 +141,7 @@ Public Class Form仕訳決算
                     End If
 
                     datestart = stryear & "/" & thism.ToString & "/01"
-                    nextdatestart = Format(CInt(wky) + add年, "0000") & "/" & nextm.ToString & "/01"
+                    nextdatestart = Format(wky + add年, "0000") & "/" & nextm.ToString & "/01"
                     ' The day before the first of the following month is the last day of the end
                     ' month, leap years included.
                     dateend = nextdatestart.AddDays(-1)
@@ -255,7 +255,7 @@ Public Class Form仕訳決算
 
                 strterm = getterm(datestart, dateend)
                 期名.Text = strterm
-                GoTo label2
+                GoTo 清算表作成
             End If
 
             Dim add年 As Integer
@@ -280,7 +280,7 @@ Public Class Form仕訳決算
 
         Catch ex As System.Exception
         End Try
-label2:
+清算表作成:
         '清算表印刷用SQL文作成
         If SactSou() = 0 Then
 

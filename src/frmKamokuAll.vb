@@ -44,9 +44,9 @@ Public Class Form勘定科目表
 
         '科目テーブルの内容をレコード別に読み込み
         Dim i As Integer
-        Dim dsKT As New DataSetKamoku.勘定科目表DataTable
+        Dim dtKT As New DataSetKamoku.勘定科目表DataTable
         Dim drKT As DataRow
-        drKT = dsKT.NewRow
+        drKT = dtKT.NewRow
 
         '*********************************
         Dim dvKT As New DataView(DataSetKamoku1.勘定科目表)
@@ -79,7 +79,7 @@ Public Class Form勘定科目表
                 KMru = Trim(dvKT(i)("科目内容").ToString)
 
                 i = i + 1
-                drKT = dsKT.NewRow
+                drKT = dtKT.NewRow
                 'レコードの保存
                 drKT.Item("科目ID") = KJID
                 drKT.Item("補助科目ID") = HJID
@@ -106,10 +106,10 @@ Public Class Form勘定科目表
                     ' win.
                     If drKT.Item("科目ID") = KJID And drKT.Item("補助科目ID") = HJID Then
                     Else
-                        dsKT.Rows.Add(drKT)
+                        dtKT.Rows.Add(drKT)
 
                         'レコードの保存
-                        drKT = dsKT.NewRow
+                        drKT = dtKT.NewRow
                         drKT.Item("科目ID") = KJID
                         drKT.Item("補助科目ID") = HJID
                         drKT.Item("科目区分") = KMKBN
@@ -126,18 +126,18 @@ Public Class Form勘定科目表
 
 
             ' With an empty view, this adds the blank row made at the top.
-            dsKT.Rows.Add(drKT)
+            dtKT.Rows.Add(drKT)
 
             If DataSetKamoku1.Tables.Contains("勘定科目表") = True Then
                 DataSetKamoku1.Tables.Remove("勘定科目表")
             End If
-            DataSetKamoku1.Tables.Add(dsKT)
+            DataSetKamoku1.Tables.Add(dtKT)
 
-            dsKT.Dispose()
+            dtKT.Dispose()
             dvKT.Dispose()
 
         Catch exp As Exception
-            dsKT.Dispose()
+            dtKT.Dispose()
             dvKT.Dispose()
             Throw
 

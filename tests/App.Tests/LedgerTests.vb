@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' 合計試算表 and 決算諸表 on the worked example of issue 5. Slips go in through Form仕訳.SAactinsert
+''' 合計試算表 and 決算諸表 on a worked example. Slips go in through Form仕訳.SAactinsert
 ''' with the buffer set as the entry screen sets it; the period is the sample edition's, with today
 ''' pinned to 2026/12/15, so it runs from 2025/01/01 to 翌12 and 2024 is the earlier period.
 ''' </summary>
@@ -109,7 +109,7 @@ Public Class LedgerTests
         Assert.Equal(50L, CLng(Row(sheet, "科目ID='502'")("決算借方金額")))
         Assert.Equal(350L, CLng(Row(sheet, "科目名='当期純（利益）'")("貸借貸方金額")))
 
-        c.Buttond清算表.PerformClick()
+        c.Button清算表.PerformClick()
         c.Button損益計算書.PerformClick()
         c.Button貸借対照表.PerformClick()
         Assert.Same(sheet, Shown(Of Form清算表)())
