@@ -218,7 +218,6 @@ namespace Siwake
 
 
 			Random rd1 = new Random();
-			int iRand = 0;
 
 			//取得した問題ＩＤをランダムに格納
 			SQLData sqlReader = new SQLData();
@@ -235,9 +234,8 @@ namespace Siwake
 			{
 				//データ取得
 				sqlReader.Read();
-				iRand = rd1.Next(iCountLv - i);
 
-				int k = iRand;
+				int k = rd1.Next(iCountLv - i);
 				//ランダムの値の位置の値が空白でなければ空白の箇所を選択
 				while (k < lstQuestionNo.Length)
 				{
@@ -301,14 +299,14 @@ namespace Siwake
 			sqlReader.Open();
 
 
-			int iRetCount = 0;
+			int iRetSum = 0;
 			while (sqlReader.Read())
 			{
-				iRetCount += int.Parse(sqlReader.reader[0].ToString().Substring(0, 6));
+				iRetSum += int.Parse(sqlReader.reader[0].ToString().Substring(0, 6));
 			}
 			sqlReader.Close();
 			sqlReader = null;
-			return iRetCount;
+			return iRetSum;
 		}
 
 		/// <summary>

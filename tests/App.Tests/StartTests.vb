@@ -8,11 +8,11 @@ Public Class StartTests
         UseNewDatabase()
         ' A settings file points at a database that does not exist yet, so FormCONN appears.
         writini仕訳()
-        Dim conn As Integer = 0
+        Dim connShown As Integer = 0
         Dim menu As FormMENUE
         Using d As New Dialogs(Function(f)
                                    If TypeOf f Is FormCONN Then
-                                       conn += 1
+                                       connShown += 1
                                        CType(f, FormCONN).Button進む.PerformClick()
                                        Return True
                                    End If
@@ -21,7 +21,7 @@ Public Class StartTests
             menu = New FormMENUE
             Assert.Contains(d.Texts, Function(t) t.Contains("サンプル版"))
         End Using
-        Assert.Equal(1, conn)
+        Assert.Equal(1, connShown)
         Assert.True(samplesw)
         Assert.False(menu.PanelPROJECT.Visible)
         Assert.Equal(Cmitouroku, menu.Labelkaisyaname.Text)

@@ -11,7 +11,7 @@ namespace Quiz.Tests
 	/// </summary>
 	public class QuizTests
 	{
-		private const BindingFlags Any = BindingFlags.NonPublic | BindingFlags.Instance;
+		private const BindingFlags NonPublicInstance = BindingFlags.NonPublic | BindingFlags.Instance;
 
 		/// <summary>
 		/// frmMain と同じく、オーナー付きで問題フォームを開く
@@ -26,7 +26,7 @@ namespace Quiz.Tests
 
 		private static T Get<T>(frmQuestion frm, string strName)
 		{
-			return (T)typeof(frmQuestion).GetField(strName, Any).GetValue(frm);
+			return (T)typeof(frmQuestion).GetField(strName, NonPublicInstance).GetValue(frm);
 		}
 
 		/// <summary>
@@ -35,7 +35,7 @@ namespace Quiz.Tests
 		private static void Drop(frmQuestion frm, string strList, string strTag)
 		{
 			DragEventArgs e = new DragEventArgs(new DataObject(DataFormats.Text, strTag), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy);
-			typeof(Control).GetMethod("OnDragDrop", Any).Invoke(Get<ListBox>(frm, strList), new object[] { e });
+			typeof(Control).GetMethod("OnDragDrop", NonPublicInstance).Invoke(Get<ListBox>(frm, strList), new object[] { e });
 		}
 
 		[Fact]
@@ -61,7 +61,7 @@ namespace Quiz.Tests
 		{
 			frmQuestion frm = Start(new Form(), 1);
 			Get<Label>(frm, "lblQuestionNo").Text = "2";
-			MethodInfo sum = typeof(frmQuestion).GetMethod("GetKariKasiNoSum", Any);
+			MethodInfo sum = typeof(frmQuestion).GetMethod("GetKariKasiNoSum", NonPublicInstance);
 
 			Assert.Equal(100, sum.Invoke(frm, new object[] { 1 }));
 			Assert.Equal(110000, sum.Invoke(frm, new object[] { 2 }));
@@ -92,7 +92,7 @@ namespace Quiz.Tests
 			{
 				// mono の MessageBox はフォームなので、文言を読んで閉じる
 				Form box = Application.OpenForms[Application.OpenForms.Count - 1];
-				strShown = (string)box.GetType().GetField("msgbox_text", Any).GetValue(box);
+				strShown = (string)box.GetType().GetField("msgbox_text", NonPublicInstance).GetValue(box);
 				timer.Stop();
 				box.Close();
 			};
