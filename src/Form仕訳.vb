@@ -372,7 +372,7 @@ Public Class Form仕訳
         Cursor.Show()
         ' Re-highlights the current grid row after the refresh. This is skipped when the grid has
         ' no current row (-1) or no rows; Mono reports row 0 for an empty grid.
-        If DataGrid選択仕訳伝票.CurrentRowIndex >= 0 AndAlso BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count > 0 Then
+        If DataGrid選択仕訳伝票.CurrentRowIndex >= 0 AndAlso S一覧件数(DataGrid選択仕訳伝票) > 0 Then
             DataGrid選択仕訳伝票.Select(DataGrid選択仕訳伝票.CurrentRowIndex)
             DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
         End If
@@ -1101,7 +1101,7 @@ Public Class Form仕訳
                 DataGrid選択仕訳伝票.SelectionForeColor = Color.Aqua
                 ' No slip is picked when the grid has no current row or no rows; Mono reports row 0
                 ' for an empty grid.
-                If wi < 0 OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then
+                If wi < 0 OrElse S一覧件数(DataGrid選択仕訳伝票) = 0 Then
                     DataGrid選択仕訳伝票.DataSource = Nothing
                     SInitBufW()
                 Else
@@ -1270,9 +1270,7 @@ Public Class Form仕訳
     End Sub
 
     Private Sub DataGrid選択仕訳伝票_EnterLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid選択仕訳伝票.Enter, DataGrid選択仕訳伝票.Leave
-        ' Mono's DataGrid starts or ends an edit of its list when the focus enters or leaves it, and
-        ' fails on a cleared (DataSource = Nothing) or empty one; it gets a list that takes no rows.
-        If DataGrid選択仕訳伝票.DataSource Is Nothing OrElse BindingContext(DataGrid選択仕訳伝票.DataSource, DataGrid選択仕訳伝票.DataMember).Count = 0 Then DataGrid選択仕訳伝票.DataSource = New Object() {}
+        S空一覧(DataGrid選択仕訳伝票)
     End Sub
 
     Private Sub 備考_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 備考.TextChanged

@@ -227,7 +227,7 @@ Public Class Form科目検索
         currt = DataGrid科目検索.CurrentRowIndex
         ' Nothing is shown when the grid has no current row or no rows; Mono reports row 0 for an
         ' empty grid.
-        If currt < 0 OrElse BindingContext(DataGrid科目検索.DataSource, DataGrid科目検索.DataMember).Count = 0 Then Exit Sub
+        If currt < 0 OrElse S一覧件数(DataGrid科目検索) = 0 Then Exit Sub
         w科目ID = DataGrid科目検索.Item(currt, 0)
         w補助科目ID = DataGrid科目検索.Item(currt, 1)
         科目ID表示.Text = DataGrid科目検索.Item(currt, 0)
@@ -247,9 +247,8 @@ Public Class Form科目検索
     End Sub
 
     Private Sub DataGrid科目検索_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid科目検索.Enter
-        ' Mono's DataGrid fails when the focus enters an empty list or leaves a cleared one
-        ' (DataSource = Nothing), so either gets a list that takes no rows as the focus enters.
-        If DataGrid科目検索.DataSource Is Nothing OrElse BindingContext(DataGrid科目検索.DataSource, DataGrid科目検索.DataMember).Count = 0 Then DataGrid科目検索.DataSource = New Object() {}
+        ' A cleared list is left as the focus leaves, so it is mended as the focus enters.
+        S空一覧(DataGrid科目検索)
     End Sub
 
     Private Sub Button科目区分検索_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button科目区分検索.Click

@@ -462,6 +462,23 @@ Module Module仕訳
     End Function
 
     ''' <summary>
+    ''' The number of rows in the grid's list. Mono reports row 0 as the current row of an empty
+    ''' grid, so the row index alone does not tell whether a row is there.
+    ''' </summary>
+    Public Function S一覧件数(ByVal grid As DataGrid) As Integer
+        Return grid.BindingContext(grid.DataSource, grid.DataMember).Count
+    End Function
+
+    ''' <summary>
+    ''' Mono's DataGrid starts or ends an edit of its list when the focus enters or leaves it, and
+    ''' fails on a cleared (DataSource = Nothing) or empty one; such a grid gets a list that takes
+    ''' no rows.
+    ''' </summary>
+    Public Sub S空一覧(ByVal grid As DataGrid)
+        If grid.DataSource Is Nothing OrElse S一覧件数(grid) = 0 Then grid.DataSource = New Object() {}
+    End Sub
+
+    ''' <summary>
     ''' Brackets an identifier and doubles any ] inside it, so a]b becomes [a]]b].
     ''' </summary>
     Private Function QuoteName(ByVal name As String) As String
